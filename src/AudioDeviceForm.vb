@@ -1,0 +1,175 @@
+Public Class AudioDeviceForm
+
+    Dim InputRecodingDeviceCount_UShort As UShort
+    Private Sub AudioDeviceForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' A value of 2600 takes the Vista listing; every other value takes the XP routine.
+        Select Case OS_UInt16
+            Case 2600   'Mode For Microsoft Windows Vista
+                InputAudioDevice_Vista()
+            Case Else
+                InputAudioDevice_XP()
+        End Select
+
+        Language()
+
+        ' Setting ComboBoxOK.Text during load raises TextChanged, which enables Apply, so it is
+        ' disabled again here after loading.
+        ButtonApply.Enabled = False
+
+
+    End Sub
+
+    Private Sub InputAudioDevice_XP()
+
+       
+    End Sub
+
+
+    Private Sub InputAudioDevice_Vista()
+
+        ' With On Error Resume Next, a failing step is skipped and the list may come out partial
+        ' or empty without any message.
+        On Error Resume Next
+        ComboBoxOK.Items.Clear()
+        Dim WMEncoder_Item As New WMEncoderLib.WMEncoder ' /*WMEncoder Object*/
+        Dim Pid_Srcm_DevCtlm As WMEncoderLib.IWMEncDeviceControlPluginInfoManager
+        Dim i, j As Integer
+        Dim PiCur As WMEncoderLib.IWMEncPluginInfo
+
+        Dim PiCol As WMEncoderLib.IWMEncSourcePluginInfoManager
+
+        PiCol = CType(WMEncoder_Item, WMEncoderLib.IWMEncoder2).SourcePluginInfoManager
+        Pid_Srcm_DevCtlm = CType(WMEncoder_Item, WMEncoderLib.IWMEncoder2).DeviceControlPluginInfoManager
+
+        For i = 0 To PiCol.Count - 1
+
+            PiCur = PiCol.Item(i)
+            If PiCur.SchemeType = "DEVICE" And PiCur.Resources = True Then
+
+
+                For j = 0 To PiCur.Count - 1
+                    ' The audio test is on the plugin, not on each resource, so a plugin's
+                    ' resources are added all together or not at all.
+                    If PiCur.MediaType = WMEncoderLib.WMENC_SOURCE_TYPE.WMENC_AUDIO Then
+                        ComboBoxOK.Items.Add(PiCur.Item(j))
+                    End If
+                Next
+
+            End If
+        Next
+
+
+        If UCase(InputDevice.AudioDevice_String.Substring(0, 9)) = "DEVICE://" Then
+            ComboBoxOK.Text = InputDevice.AudioDevice_String.Substring(9)
+        End If
+
+
+    End Sub
+
+
+    Private Sub Language()
+
+        Me.Text = AudioDeviceForm_Title_Str
+
+        Me.LabelNotice.Text = AudioDeviceForm_LabelNotice_Text_Str
+
+        Me.ButtonOK.Text = AudioDeviceForm_ButtonOK_Text_Str
+        ToolTip1.SetToolTip(ButtonOK, AudioDeviceForm_ButtonOK_Tip_Str)
+
+        Me.ButtonClose.Text = AudioDeviceForm_ButtonClose_Text_Str
+        ToolTip1.SetToolTip(ButtonClose, AudioDeviceForm_ButtonClose_Tip_Str)
+
+        Me.ButtonApply.Text = AudioDeviceForm_ButtonApply_Text_Str
+        ToolTip1.SetToolTip(ButtonApply, AudioDeviceForm_ButtonApply_Tip_Str)
+
+    End Sub
+
+    Private Sub ButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+        If Me.ComboBoxOK.Text.Length = 0 Then Exit Sub
+
+        If SaveDefinition() Then Me.Close()
+    End Sub
+
+    Private Sub ButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApply.Click
+        If Me.ComboBoxOK.Text.Length = 0 Then Exit Sub
+
+        ' Apply stays enabled when saving fails, so the user can retry.
+        If SaveDefinition() Then
+            Me.ButtonApply.Enabled = False
+        End If
+    End Sub
+
+    Private Function SaveDefinition() As Boolean
+        SaveDefinition = True
+        ' Any error returns False, but AudioDevice_String may already hold the new device by then.
+        On Error GoTo line_0
+
+        InputDevice.AudioDevice_String = "DEVICE://" + Me.ComboBoxOK.Text
+
+        'if Encoder is running. restart encoder. Releases input device.
+        If CType(AC_Encoder, WMEncoderLib.IWMEncoder2).RunState = WMEncoderLib.WMENC_ENCODER_STATE.WMENC_ENCODER_RUNNING Then
+            ' Stop must come before the rebuild so the old input device is released, and the
+            ' preview can only restart after Start.
+            CType(AC_Encoder, WMEncoderLib.IWMEncoder2).Stop()
+
+            'rebuild encoder object. input changes
+            ini_AC_Encoder_Boolean(CUShort(AC_Index_Integer))
+
+            CType(AC_Encoder, WMEncoderLib.IWMEncoder2).Start()
+
+            'reStart Preview
+            CType(PreView, WMPREVIEWLib.IWMEncDataViewVB).SetViewProperties(PreviewStream_Integer, MainForm.PictureBoxCam.Handle.ToInt32)
+            CType(PreView, WMPREVIEWLib.IWMEncDataViewVB).StartView(PreviewStream_Integer)
+            MainForm.ButtonTextAndTip("Cam", 0)
+        Else
+
+            'changes occur when encode is resumed.
+            MainForm.ButtonTextAndTip("TV", 0)
+
+        End If
+
+        MainForm.ButtonTextAndTip("Voice", 0)
+        MainForm.ButtonTextAndTip("Screen", 0)
+
+        Exit Function
+line_0:
+        Return False
+    End Function
+
+    Private Sub AudioDeviceForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        ' Leaves 130 pixels beside the list; at the 397 minimum width the list is 267 wide.
+        Me.ComboBoxOK.Width = Me.Width - 130
+    End Sub
+
+    Private Sub ButtonOK_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOK.Paint
+        If istoDrawaccessKeyUnderline_Boolean Then
+            Dim MyPen2 As New Pen(Color.Black, 1)
+            ' Draws a 9-pixel access-key underline at the stored position.
+            e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonOK_PaintX), CInt(AudioDeviceForm_ButtonOK_PaintY), AudioDeviceForm_ButtonOK_PaintX + 9, CInt(AudioDeviceForm_ButtonOK_PaintY))
+        End If
+    End Sub
+
+    Private Sub ButtonClose_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
+        If istoDrawaccessKeyUnderline_Boolean Then
+            Dim MyPen2 As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonClose_PaintX), CInt(AudioDeviceForm_ButtonClose_PaintY), AudioDeviceForm_ButtonClose_PaintX + 9, CInt(AudioDeviceForm_ButtonClose_PaintY))
+        End If
+    End Sub
+
+    Private Sub ButtonApply_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
+        If istoDrawaccessKeyUnderline_Boolean Then
+            Dim MyPen2 As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonApply_PaintX), CInt(AudioDeviceForm_ButtonApply_PaintY), AudioDeviceForm_ButtonApply_PaintX + 9, CInt(AudioDeviceForm_ButtonApply_PaintY))
+        End If
+    End Sub
+
+    Private Sub ComboBoxOK_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxOK.TextChanged
+        ButtonApply.Enabled = True
+    End Sub
+
+End Class
