@@ -347,7 +347,7 @@ L0:
             Case "Voice"
                 ' The hot key is listed only when it is enabled and has modifiers; otherwise the
                 ' tip's last line ends empty.
-                If HotKey.RecVoice_Boolean And (HotKey.RecVoiceModifiers_String.Length > 0) Then
+                If HotKey.RecVoice_Boolean AndAlso (HotKey.RecVoiceModifiers_String.Length > 0) Then
                     myHotKey_String = HotKey.RecVoiceModifiers_String & " + " & HotKey.RecVoiceKey_String
                 Else
                     myHotKey_String = ""
@@ -391,7 +391,7 @@ L0:
                 End Select
 
             Case "Screen"
-                If HotKey.RecScreen_Boolean And (HotKey.RecScreenModifiers_String.Length > 0) Then
+                If HotKey.RecScreen_Boolean AndAlso (HotKey.RecScreenModifiers_String.Length > 0) Then
                     myHotKey_String = HotKey.RecScreenModifiers_String & " + " & HotKey.RecScreenKey_String
                 Else
                     myHotKey_String = ""

@@ -171,7 +171,7 @@ Partial Public Class MainForm
         Dim i As Integer
         Year_String = InsertZeroAtStr(Year(Now), 2)
         Month_String = InsertZeroAtStr(Month(Now), 2)
-        Day_String = InsertZeroAtStr(Day(Now), 2)
+        Day_String = InsertZeroAtStr(Microsoft.VisualBasic.DateAndTime.Day(Now), 2)
         Hour_String = InsertZeroAtStr(Hour(Now), 2)
         Minute_String = InsertZeroAtStr(Minute(Now), 2)
         Second_String = InsertZeroAtStr(Second(Now), 2)

@@ -70,7 +70,7 @@ Partial Public Class MainForm
 
         Now_Year = InsertZeroAtStr(Year(Now), 2)
         Now_Month = InsertZeroAtStr(Month(Now), 2)
-        Now_Day = InsertZeroAtStr(Day(Now), 2)
+        Now_Day = InsertZeroAtStr(Microsoft.VisualBasic.DateAndTime.Day(Now), 2)
         Now_Hour = InsertZeroAtStr(Hour(Now), 2)
         Now_Minute = InsertZeroAtStr(Minute(Now), 2)
         Now_Second = InsertZeroAtStr(Second(Now), 2)

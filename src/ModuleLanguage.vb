@@ -502,6 +502,31 @@ Module ModuleLanguage
     Public AverageSplitForm_ButtonClose_PaintY As Int16 = 20
 #End Region
 
+#Region "SplitMediaFileForm"
+    Public SplitMediaFileForm_Title_Str As String = "平均分割文件"
+    Public SplitMediaFileForm_LabelSourceFile_Text_Str As String = "原始文件："
+    Public SplitMediaFileForm_LabelOutputFolder_Text_Str As String = "输出文件夹："
+    Public SplitMediaFileForm_LabelRecordTimeLengthHour_Text_Str As String = "小时"
+    Public SplitMediaFileForm_LabelRecordTimeLengthMinute_Text_Str As String = "分钟"
+    Public SplitMediaFileForm_LabelRecordTimeLengthSecond_Text_Str As String = "秒"
+    Public SplitMediaFileForm_LabelPerClip_Text_Str As String = "每段"
+    Public SplitMediaFileForm_LabelSplitState_Stop_Text_Str As String = "停止"
+    Public SplitMediaFileForm_LabelSplitState_Running_Text_Str As String = "正在分割"
+    Public SplitMediaFileForm_LabelElapsedtimeText_Text_Str As String = "用时"
+    Public SplitMediaFileForm_ButtonSplit_Text_Str As String = "(&B)分割"
+    Public SplitMediaFileForm_ButtonSplit_Tip_Str As String = "开始分割"
+    Public SplitMediaFileForm_ButtonSplit_PaintX As Int16 = 33
+    Public SplitMediaFileForm_ButtonSplit_PaintY As Int16 = 19
+    Public SplitMediaFileForm_ButtonStop_Text_Str As String = "(&S)停止"
+    Public SplitMediaFileForm_ButtonStop_Tip_Str As String = "停止分割"
+    Public SplitMediaFileForm_ButtonStop_PaintX As Int16 = 33
+    Public SplitMediaFileForm_ButtonStop_PaintY As Int16 = 20
+    Public SplitMediaFileForm_ButtonClose_Text_Str As String = "(&C)取消"
+    Public SplitMediaFileForm_ButtonClose_Tip_Str As String = "关闭本窗口"
+    Public SplitMediaFileForm_ButtonClose_PaintX As Int16 = 33
+    Public SplitMediaFileForm_ButtonClose_PaintY As Int16 = 20
+#End Region
+
 #Region "GetPartOfForm"
     Public GetPartOfForm_Title_Str As String = "截取部分"
     Public GetPartOfForm_LabelSourceFile_Text_Str As String = "原始文件："
