@@ -138,7 +138,7 @@ L0:
         SubKey.SetValue("RecVoiceModifiers_String", HotKey.RecVoiceModifiers_String, RegistryValueKind.String)
         SubKey.SetValue("RecVoiceKey_String", HotKey.RecVoiceKey_String, RegistryValueKind.String)
         ' The flag is stored as text with REG_SZ, so it reads back as "True" or "False".
-        SubKey.SetValue("RecVoice_Boolean", HotKey.RecVoice_Boolean, RegistryValueKind.String)
+        SubKey.SetValue("RecVoice_Boolean", CStr(HotKey.RecVoice_Boolean), RegistryValueKind.String)
         SubKey.Close()
         Exit Sub
 L0:
@@ -171,7 +171,7 @@ L0:
         SubKey.SetValue("RecScreenModifiers_String", HotKey.RecScreenModifiers_String, RegistryValueKind.String)
         SubKey.SetValue("RecScreenKey_String", HotKey.RecScreenKey_String, RegistryValueKind.String)
         ' Stored as REG_SZ text, matching how the read routine expects it.
-        SubKey.SetValue("RecScreen_Boolean", HotKey.RecScreen_Boolean, RegistryValueKind.String)
+        SubKey.SetValue("RecScreen_Boolean", CStr(HotKey.RecScreen_Boolean), RegistryValueKind.String)
         SubKey.Close()
         Exit Sub
 L0:

@@ -379,14 +379,14 @@ Label_Err:
         SubKey.SetValue("Height_UInteger", MainFormSet.Height_UInteger, RegistryValueKind.DWord)
         ' Booleans are written as strings ("True"/"False"), and ReadMainFormSet turns them back
         ' with CType.
-        SubKey.SetValue("StayOnTray_Boolean", MainFormSet.StayOnTray_Boolean, RegistryValueKind.String)
+        SubKey.SetValue("StayOnTray_Boolean", CStr(MainFormSet.StayOnTray_Boolean), RegistryValueKind.String)
 
         SubKey.SetValue("Volume_UInteger", MainFormSet.Volume_UInteger, RegistryValueKind.DWord)
         SubKey.SetValue("RecFilePath_String", MainFormSet.RecFilePath_String, RegistryValueKind.String)
         SubKey.SetValue("OpenFilePath_String", MainFormSet.OpenFilePath_String, RegistryValueKind.String)
         SubKey.SetValue("ChannelFilePath_String", MainFormSet.ChannelFilePath_String, RegistryValueKind.String)
 
-        SubKey.SetValue("PreviewCamera_Boolean", MainFormSet.PreviewCamera_Boolean, RegistryValueKind.String)
+        SubKey.SetValue("PreviewCamera_Boolean", CStr(MainFormSet.PreviewCamera_Boolean), RegistryValueKind.String)
 
         SubKey.Close()
 Label_Err:

@@ -15,14 +15,14 @@ Partial Public Class MainForm
         appKey = Registry.CurrentUser.CreateSubKey("Software\LivePlayRecorder\Options")
         ' Booleans are written as REG_SZ text ("True"/"False") and turned back into Booleans by
         ' implicit conversion in ReadOptions.
-        appKey.SetValue("TopMost_Boolean", OptionsSet.TopMost_Boolean, RegistryValueKind.String)
-        appKey.SetValue("HideChannels_Boolean", OptionsSet.HideChannels_Boolean, RegistryValueKind.String)
-        appKey.SetValue("HideRecFiles_Boolean", OptionsSet.HideRecFiles_Boolean, RegistryValueKind.String)
-        appKey.SetValue("AutoReconnect_Boolean", OptionsSet.AutoReconnect_Boolean, RegistryValueKind.String)
-        appKey.SetValue("AutoPlayLastChannel_Boolean", OptionsSet.AutoPlayLastChannel_Boolean, RegistryValueKind.String)
-        appKey.SetValue("RestrictMouseAreaOnScreen_Boolean", OptionsSet.RestrictMouseAreaOnScreen_Boolean, RegistryValueKind.String)
-        appKey.SetValue("LivePlaybackRecScreen_Boolean", OptionsSet.LivePlaybackRecScreen_Boolean, RegistryValueKind.String)
-        appKey.SetValue("RecordingMute_Boolean", OptionsSet.RecordingMute_Boolean, RegistryValueKind.String)
+        appKey.SetValue("TopMost_Boolean", CStr(OptionsSet.TopMost_Boolean), RegistryValueKind.String)
+        appKey.SetValue("HideChannels_Boolean", CStr(OptionsSet.HideChannels_Boolean), RegistryValueKind.String)
+        appKey.SetValue("HideRecFiles_Boolean", CStr(OptionsSet.HideRecFiles_Boolean), RegistryValueKind.String)
+        appKey.SetValue("AutoReconnect_Boolean", CStr(OptionsSet.AutoReconnect_Boolean), RegistryValueKind.String)
+        appKey.SetValue("AutoPlayLastChannel_Boolean", CStr(OptionsSet.AutoPlayLastChannel_Boolean), RegistryValueKind.String)
+        appKey.SetValue("RestrictMouseAreaOnScreen_Boolean", CStr(OptionsSet.RestrictMouseAreaOnScreen_Boolean), RegistryValueKind.String)
+        appKey.SetValue("LivePlaybackRecScreen_Boolean", CStr(OptionsSet.LivePlaybackRecScreen_Boolean), RegistryValueKind.String)
+        appKey.SetValue("RecordingMute_Boolean", CStr(OptionsSet.RecordingMute_Boolean), RegistryValueKind.String)
         appKey.SetValue("LastChannel_String", OptionsSet.LastChannel_String, RegistryValueKind.String)
         appKey.Close()
     End Sub

@@ -101,6 +101,11 @@ Partial Public Class MainForm
         AxWindowsMediaPlayer1.settings.volume = (PictureBoxVolumeTop.Location.X - 90) * 2
     End Sub
 
+    Private Sub PictureBoxVolumeTop_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxVolumeTop.MouseDown
+        VolumeMouseDown_Bollean = True
+        VolumeMousePos_Point = e.Location
+    End Sub
+
     Private Sub PictureBoxVolumeTop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxVolumeTop.MouseMove
         If VolumeMouseDown_Bollean = True Then
             Dim x As Integer = VolumeMousePos_Point.X - e.X
@@ -246,6 +251,11 @@ L0:
         ' of the duration. So 50 of 200 pixels on 120 s seeks to 30 s. Errors, such as having no
         ' current media, are ignored.
         AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = AxWindowsMediaPlayer1.currentMedia.duration * (LabelProgressTop.Left - LabelProgressBack.Left) / LabelProgressBack.Width
+    End Sub
+
+    Private Sub LabelProgressTop_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelProgressTop.MouseDown
+        ProgressMouseDown_Bollean = True
+        ProgressMousePos_Point = e.Location
     End Sub
 
     Private Sub LabelProgressTop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelProgressTop.MouseMove

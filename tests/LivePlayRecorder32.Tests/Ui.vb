@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
@@ -7,6 +8,7 @@ Imports System.Threading
 Public Module Ui
     Private ReadOnly Ready As New ManualResetEvent(False)
     Private Host As Form
+    Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Private Sub Start()
         If Host IsNot Nothing Then Exit Sub
@@ -36,6 +38,48 @@ Public Module Ui
             Thread.Sleep(10)
         End While
     End Sub
+
+    Public Sub Pump(ByVal seconds As Double)
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
+        WaitFor(Function() DateTime.Now > deadline, seconds + 1)
+    End Sub
+
+    ''' <summary>Runs the action on the next modal window (a dialog or a message box) once it shows.</summary>
+    Public Sub Answer(ByVal action As Action(Of Form))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                                   If dialog Is Nothing Then Exit Sub
+                                   timer.Dispose()
+                                   action(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Answers the next message box with OK; the function gives back its text.</summary>
+    Public Function AnswerMessage() As Func(Of String)
+        Dim text As String = Nothing
+        Answer(Sub(box)
+                   text = String.Join(" ", box.GetType().GetFields(Hidden).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(box))))
+                   box.Close()
+               End Sub)
+        Return Function() text
+    End Function
+
+    ''' <summary>Raises a control's event the way a user's action does, through its On... method.</summary>
+    Public Sub Fire(ByVal control As Object, ByVal method As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(method, Hidden, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
+    Public Function Mouse(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs
+        Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+    End Function
+
+    ''' <summary>Calls one of the program's private routines (on a type for a module's).</summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal method As String, ParamArray args() As Object) As Object
+        Dim type As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
+        Return type.GetMethod(method, Hidden).Invoke(If(TypeOf target Is Type, Nothing, target), args)
+    End Function
 
     ''' <summary>The main window as the program shows it, loaded once and shared by the tests.</summary>
     Public Function MainWindow() As Global.LivePlayRecorder32.MainForm
