@@ -12,7 +12,7 @@ Public Class PlaybackTests
     End Sub
 
     ''' <summary>Opens a stand-in video of the given seconds through File > Open and waits until it plays.</summary>
-    Private Shared Function OpenVideo(ByVal seconds As Integer) As String
+    Friend Shared Function OpenVideo(ByVal seconds As Integer) As String
         Dim file As String = TestMedia.Write(Path.Combine(TestMedia.NewFolder(), "clip.wmv"), seconds)
         Ui.Answer(Sub(dialog) ChooseFile(dialog, file))
         Ui.MainWindow().m_M_Open.PerformClick()
