@@ -1,0 +1,108 @@
+Imports LivePlayRecorder32.ModuleFirst
+Imports LivePlayRecorder32.WMEncoderModule
+
+Public Class RecordingRuleTests
+
+    ''' <summary>Records the screen area for a moment with the given format; gives the size of its picture.</summary>
+    Private Shared Function ScreenPictureSize(ByVal form As Global.LivePlayRecorder32.MainForm, ByVal format As String, ByVal area As Rectangle) As Size
+        RecFormat.Rec_AS_Format_String = format
+        HotKey.RecScreenModifiers_String = ""
+        isRecordFullScreen_Boolean = False
+        Assert.Equal(0L, form.StartRec_AS(area.Top, area.Left, area.Height, area.Width))
+        form.ButtonRecScreen.PerformClick()
+        Dim header() As String = Nothing
+        Return TestMedia.Picture(RecordingTests.Recorded(form, header)(0)).Size
+    End Function
+
+    <Fact>
+    Public Sub ScreenOutputSizeFollowsTheFormatName()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   RecordingTests.NewRecordingsFolder(form)
+                   Dim area As New Rectangle(100, 100, 301, 201)
+                   Assert.Equal(New Size(150, 100), ScreenPictureSize(form, "1/2 Size of Source 768Kbps", area))
+                   Assert.Equal(New Size(226, 152), ScreenPictureSize(form, "3/4 Size of Source 256Kbps", area))
+                   Assert.Equal(New Size(302, 202), ScreenPictureSize(form, "Same Size of Source 128Kbps", area))
+                   Assert.Equal(New Size(160, 120), ScreenPictureSize(form, "160X120 1024Kbps", area))
+                   RecFormat.Rec_AS_Format_String = Rec_AS_FormatDefault_String
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CroppingMarginsAreEvenAndNeverNegative()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   RecordingTests.NewRecordingsFolder(form)
+                   RecScreenOverlayFormTopMargin_Integer = 4 : RecScreenOverlayFormBottomMargin_Integer = 4
+                   RecScreenOverlayFormLeftMargin_Integer = 4 : RecScreenOverlayFormRightMargin_Integer = 4
+                   Dim screen As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.Bounds
+                   ScreenPictureSize(form, "Same Size of Source 768Kbps", New Rectangle(-11, 101, 200, screen.Height))
+                   Assert.Equal(104, AS_SrcVid.CroppingTopMargin)
+                   Assert.Equal(0, AS_SrcVid.CroppingLeftMargin)
+                   Assert.Equal(0, AS_SrcVid.CroppingBottomMargin)
+                   Assert.Equal(screen.Width + 11 - 200 + 4 - (screen.Width + 11 - 200 + 4) Mod 2, AS_SrcVid.CroppingRightMargin)
+                   RecScreenOverlayFormTopMargin_Integer = 0 : RecScreenOverlayFormBottomMargin_Integer = 0
+                   RecScreenOverlayFormLeftMargin_Integer = 0 : RecScreenOverlayFormRightMargin_Integer = 0
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TvOutputSizeFollowsTheFormatName()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   RecordingTests.NewRecordingsFolder(form)
+                   For Each name As String In {"1/2 Size of Source 512Kbps", "176X144 768Kbps"}
+                       RecFormat.Rec_AV_Format_String = name
+                       PlaybackTests.OpenVideo(30)
+                       form.ButtonRecTVCam.PerformClick()
+                       form.ButtonRecTVCam.PerformClick()
+                       form.ButtonStop.PerformClick()
+                       Dim header() As String = Nothing
+                       Dim size As Size = TestMedia.Picture(RecordingTests.Recorded(form, header)(0)).Size
+                       Assert.Equal(If(name.StartsWith("1/2"), New Size(16, 16), New Size(176, 144)), size)
+                   Next
+                   RecFormat.Rec_AV_Format_String = Rec_AV_FormatDefault_String
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EncoderSizeIsRoundedUpToEvenAndKeptWithin16And2000()
+        Ui.Run(Sub()
+                   Ui.MainWindow()
+                   Assert.True(ini_AS_Encoder_Boolean(0, 1025, 7))
+                   Assert.Equal(1026, AS_Audnc.VideoWidth(0))
+                   Assert.Equal(16, AS_Audnc.VideoHeight(0))
+                   Assert.True(ini_AV_Encoder_Boolean(0, 3001, 1999))
+                   Assert.Equal(2000, AV_Audnc.VideoWidth(0))
+                   Assert.Equal(2000, AV_Audnc.VideoHeight(0))
+                   Assert.False(ini_AV_Encoder_Boolean(0, 65535, 100))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LockingForTvFreezesTheWindowAndUnlockingFreesIt()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   Ui.CallPrivate(form, "LockControl", CUShort(2))
+                   Assert.False(form.m_M.Enabled)
+                   Assert.False(form.ButtonRecVoice.Enabled)
+                   Assert.False(form.ListBoxChannels.Enabled)
+                   Assert.Equal(form.Size, form.MaximumSize)
+                   Assert.False(CanMoveable_Boolean)
+                   Ui.CallPrivate(form, "ULockControl", CUShort(2))
+                   Assert.True(form.m_M.Enabled)
+                   Assert.True(form.ButtonRecVoice.Enabled)
+                   Assert.True(form.ListBoxChannels.Enabled)
+                   Assert.Equal(Size.Empty, form.MaximumSize)
+                   Assert.True(CanMoveable_Boolean)
+                   Ui.CallPrivate(form, "LockControl", CUShort(1))
+                   Assert.False(form.ButtonRecScreen.Enabled)
+                   Assert.False(form.m_M_Rec_A_Format.Enabled)
+                   Ui.CallPrivate(form, "ULockControl", CUShort(1))
+                   Assert.True(form.ButtonRecScreen.Enabled)
+                   Assert.True(form.m_M_Rec_A_Format.Enabled)
+                   form.TimerRecFileSize.Enabled = False
+               End Sub)
+    End Sub
+
+End Class
