@@ -107,8 +107,12 @@ Public Class EditChannelForm
 
         If toBeEditedChannelName_String <> Trim(strWork) Then
             ' Replaces the list item in place so the channel keeps its position in the main list.
-            MainForm.ListBoxChannels.Items.RemoveAt(toBeEditedChannelIndex_Integer)
-            MainForm.ListBoxChannels.Items.Insert(toBeEditedChannelIndex_Integer, Trim(strWork))
+            ' Removing the selected item clears the selection, and SelectedIndexChanged then
+            ' overwrites toBeEditedChannelIndex_Integer, so the index is kept here first.
+            Dim EditedIndex_Integer As Integer = toBeEditedChannelIndex_Integer
+            MainForm.ListBoxChannels.Items.RemoveAt(EditedIndex_Integer)
+            MainForm.ListBoxChannels.Items.Insert(EditedIndex_Integer, Trim(strWork))
+            toBeEditedChannelIndex_Integer = EditedIndex_Integer
 
             regkey = Registry.CurrentUser.OpenSubKey("Software\LivePlayRecorder\Channels", True)
             ' Runs only when the name or type changed. The new value is written first, so deleting

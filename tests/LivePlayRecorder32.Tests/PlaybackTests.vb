@@ -6,15 +6,10 @@ Public Class PlaybackTests
         Return Ui.MainWindow().AxWindowsMediaPlayer1
     End Function
 
-    Private Shared Sub ChooseFile(ByVal dialog As Form, ByVal file As String)
-        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-    End Sub
-
     ''' <summary>Opens a stand-in video of the given seconds through File > Open and waits until it plays.</summary>
     Friend Shared Function OpenVideo(ByVal seconds As Integer) As String
         Dim file As String = TestMedia.Write(Path.Combine(TestMedia.NewFolder(), "clip.wmv"), seconds)
-        Ui.Answer(Sub(dialog) ChooseFile(dialog, file))
+        Ui.Answer(Sub(dialog) Ui.ChooseFile(dialog, file))
         Ui.MainWindow().m_M_Open.PerformClick()
         Ui.WaitFor(Function() Player().playState = WMPPlayState.wmppsPlaying)
         Return file

@@ -8,6 +8,7 @@ Imports System.Threading
 Public Module Ui
     Private ReadOnly Ready As New ManualResetEvent(False)
     Private Host As Form
+    Private ReadOnly Pending As New List(Of System.Windows.Forms.Timer)
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Private Sub Start()
@@ -24,9 +25,22 @@ Public Module Ui
         Ready.WaitOne()
     End Sub
 
+    ''' <summary>Runs the body on the UI thread; answers it left waiting and dialogs it left open end with it.</summary>
     Public Sub Run(ByVal body As Action)
         Start()
-        Host.Invoke(body)
+        Host.Invoke(Sub()
+                        Try
+                            body()
+                        Finally
+                            For Each timer In Pending
+                                timer.Dispose()
+                            Next
+                            Pending.Clear()
+                            For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                dialog.Close()
+                            Next
+                        End Try
+                    End Sub)
     End Sub
 
     ''' <summary>Pumps messages until the condition holds; fails after the time-out.</summary>
@@ -47,10 +61,12 @@ Public Module Ui
     ''' <summary>Runs the action on the next modal window (a dialog or a message box) once it shows.</summary>
     Public Sub Answer(ByVal action As Action(Of Form))
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        Pending.Add(timer)
         AddHandler timer.Tick, Sub()
                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
                                    If dialog Is Nothing Then Exit Sub
                                    timer.Dispose()
+                                   Pending.Remove(timer)
                                    action(dialog)
                                End Sub
         timer.Start()
@@ -65,6 +81,17 @@ Public Module Ui
                End Sub)
         Return Function() text
     End Function
+
+    ''' <summary>Answers the next Yes/No message box with Yes.</summary>
+    Public Sub AnswerYes()
+        Answer(Sub(box) box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick())
+    End Sub
+
+    ''' <summary>Picks a file in Mono's open or save dialog.</summary>
+    Public Sub ChooseFile(ByVal dialog As Form, ByVal file As String)
+        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+    End Sub
 
     ''' <summary>Raises a control's event the way a user's action does, through its On... method.</summary>
     Public Sub Fire(ByVal control As Object, ByVal method As String, ByVal e As EventArgs)
@@ -81,11 +108,15 @@ Public Module Ui
         Return type.GetMethod(method, Hidden).Invoke(If(TypeOf target Is Type, Nothing, target), args)
     End Function
 
-    ''' <summary>The main window as the program shows it, loaded once and shared by the tests.</summary>
-    Public Function MainWindow() As Global.LivePlayRecorder32.MainForm
+    ''' <summary>
+    ''' The main window as the program shows it, loaded once and shared by the tests. Its
+    ''' first-start help is left to the start test.
+    ''' </summary>
+    Public Function MainWindow(Optional ByVal firstStartHelp As Boolean = False) As Global.LivePlayRecorder32.MainForm
         Dim form = Global.LivePlayRecorder32.My.MyProject.Forms.MainForm
         If Not form.Visible Then
             form.Show()
+            If Not firstStartHelp Then form.TimerShowHelp.Enabled = False
             Application.DoEvents()
         End If
         Return form
