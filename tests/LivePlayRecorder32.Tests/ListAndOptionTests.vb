@@ -137,4 +137,21 @@ Public Class ListAndOptionTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SelectedOutputFolderBecomesTheRecordingsFolder()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   Dim folder As String = TestMedia.NewFolder()
+                   TestMedia.Write(Path.Combine(folder, "there.wma"), 1)
+                   Ui.Answer(Sub(dialog)
+                                 Dim browser = CType(dialog.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog), FolderBrowserDialog)
+                                 browser.SelectedPath = folder
+                                 dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                             End Sub)
+                   form.m_RecFileList_SelectOutFolder.PerformClick()
+                   Assert.Equal(folder, MainFormSet.RecFilePath_String)
+                   Assert.Equal({"there.wma"}, form.FileListBoxRecFileList.Items.Cast(Of String)().ToArray())
+               End Sub)
+    End Sub
+
 End Class
