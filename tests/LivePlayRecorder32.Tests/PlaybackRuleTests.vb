@@ -107,10 +107,7 @@ Public Class PlaybackRuleTests
         Using server As New MediaServer(TestMedia.Bytes(2))
             Ui.Run(Sub()
                        Dim form = Ui.MainWindow()
-                       Registry.CurrentUser.CreateSubKey("Software\LivePlayRecorder\Channels").SetValue("T_Last", server.Url)
-                       form.ListBoxChannels.Items.Insert(0, "T_Last")
-                       form.ListBoxChannels.SelectedIndex = 0
-                       Ui.Fire(form.ListBoxChannels, "OnDoubleClick", EventArgs.Empty)
+                       PlayChannel(form, "T_Last", server.Url)
                        form.m_M_AutoPlayLastChannel.PerformClick()
                        form.Close()
                        form = Ui.MainWindow()
