@@ -115,6 +115,9 @@ Public Module Ui
     Public Function MainWindow(Optional ByVal firstStartHelp As Boolean = False) As Global.LivePlayRecorder32.MainForm
         Dim form = Global.LivePlayRecorder32.My.MyProject.Forms.MainForm
         If Not form.Visible Then
+            ' A new main window stands for a new start of the program: the format dialog, whose
+            ' hidden lists each start fills, starts afresh too.
+            Global.LivePlayRecorder32.My.MyProject.Forms.Rec_FormatForm = Nothing
             form.Show()
             If Not firstStartHelp Then form.TimerShowHelp.Enabled = False
             Application.DoEvents()
