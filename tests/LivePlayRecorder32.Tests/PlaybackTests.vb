@@ -48,6 +48,8 @@ Public Class PlaybackTests
                    Dim file As String = OpenVideo(2)
                    Assert.Equal(Path.GetDirectoryName(file), MainFormSet.OpenFilePath_String)
                    Assert.Equal(2.0, Player().currentMedia.duration)
+                   Ui.Fire(form.TimerMediaInfo, "OnTick", EventArgs.Empty)
+                   Assert.Equal(Space(4) & "clip", form.LabelMediaInfo.Text)
                    Ui.WaitFor(Function() form.LabelProgressTop.Left > form.LabelProgressBack.Left)
                    Ui.WaitFor(Function() Player().playState = WMPPlayState.wmppsMediaEnded)
                    Assert.Equal(3, form.ButtonPlay.Tag)

@@ -144,6 +144,15 @@ Public Class RecordingTests
                    Dim header() As String = Nothing
                    Recorded(form, header)
                    Assert.Equal("64000", header(4))
+                   For Each menu In {Tuple.Create(form.m_M_Rec_AV_Format, 98), Tuple.Create(form.m_M_Rec_AS_Format, 98), Tuple.Create(form.m_M_Rec_AC_Format, 84)}
+                       Dim listed As Integer
+                       Ui.Answer(Sub(dialog)
+                                     listed = CType(dialog, Global.LivePlayRecorder32.Rec_FormatForm).ComboBoxOK.Items.Count
+                                     dialog.Close()
+                                 End Sub)
+                       menu.Item1.PerformClick()
+                       Assert.Equal(menu.Item2, listed)
+                   Next
                End Sub)
     End Sub
 
