@@ -69,7 +69,7 @@ Namespace WMPLib
         End Property
 
         Public Function getItemInfo(ByVal name As String) As String
-            If name = "Title" AndAlso Content IsNot Nothing Then Return Path.GetFileNameWithoutExtension(New Uri(_url, UriKind.RelativeOrAbsolute).ToString().Split("?"c)(0).Replace("\", "/"))
+            If name = "Title" AndAlso Content IsNot Nothing Then Return Path.GetFileNameWithoutExtension(_url.Split("?"c)(0).Replace("\", "/"))
             Return ""
         End Function
     End Class
@@ -87,12 +87,6 @@ Namespace WMPLib
 
         Public Sub pause()
             If _player.playState = WMPPlayState.wmppsPlaying OrElse _player.IsScanning Then _player.SetState(WMPPlayState.wmppsPaused)
-        End Sub
-
-        Public Sub [stop]()
-            If _player.currentMedia.Content Is Nothing Then Exit Sub
-            _player.Position = 0
-            _player.SetState(WMPPlayState.wmppsStopped)
         End Sub
 
         Public Sub fastForward()
