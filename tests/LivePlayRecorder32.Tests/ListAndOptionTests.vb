@@ -74,12 +74,15 @@ Public Class ListAndOptionTests
                    Assert.Equal(Not before(0), form.TopMost)
                    form.Bounds = New Rectangle(120, 90, 700, 430)
                    Dim bounds As Rectangle = form.Bounds
+                   Dim knob As Integer = form.PictureBoxVolumeTop.Left, volume As Integer = form.AxWindowsMediaPlayer1.settings.volume
                    form.Close()
                    form = Ui.MainWindow()
                    Ui.WaitFor(Function() Not form.TimerLoadMainFormState.Enabled)
                    items = {form.m_M_TopMost, form.m_M_HideRecFiles, form.m_M_AutoReconnect, form.m_M_RestrictMouseAreaOnScreen, form.m_M_LivePlaybackRecScreen}
                    Assert.Equal(before.Select(Function(b) Not b).ToArray(), items.Select(Function(i) i.Checked).ToArray())
                    Assert.Equal(bounds, form.Bounds)
+                   Assert.Equal(knob, form.PictureBoxVolumeTop.Left)
+                   Assert.Equal(volume, form.AxWindowsMediaPlayer1.settings.volume)
                    For Each item In items
                        item.PerformClick()
                    Next

@@ -124,15 +124,17 @@ Public Class PlaybackTests
                    Ui.Fire(form.LabelVolumeBack, "OnMouseDown", Ui.Mouse(10, 2))
                    Ui.Fire(form.LabelVolumeBack, "OnMouseUp", Ui.Mouse(10, 2))
                    Assert.Equal(form.LabelVolumeBack.Left + 10, knob.Left)
-                   Dim clicked As Integer = Player().settings.volume
-                   Ui.Fire(knob, "OnMouseDown", Ui.Mouse(3, 3))
-                   Ui.Fire(knob, "OnMouseMove", Ui.Mouse(13, 3))
-                   Ui.Fire(knob, "OnMouseUp", Ui.Mouse(13, 3))
-                   Assert.Equal(clicked + 20, Player().settings.volume)
+                   Assert.Equal(20, Player().settings.volume)
+                   For Each dragged In {New With {.By = 10, .Volume = 40}, New With {.By = -100, .Volume = 0}, New With {.By = 100, .Volume = 100}}
+                       Ui.Fire(knob, "OnMouseDown", Ui.Mouse(3, 3))
+                       Ui.Fire(knob, "OnMouseMove", Ui.Mouse(3 + dragged.By, 3))
+                       Ui.Fire(knob, "OnMouseUp", Ui.Mouse(3 + dragged.By, 3))
+                       Assert.Equal(dragged.Volume, Player().settings.volume)
+                   Next
                    form.ButtonMute.PerformClick()
                    Assert.Equal(0, Player().settings.volume)
                    form.ButtonMute.PerformClick()
-                   Assert.Equal(clicked + 20, Player().settings.volume)
+                   Assert.Equal(100, Player().settings.volume)
                End Sub)
     End Sub
 
