@@ -78,9 +78,9 @@ Public Class AddChannelForm
         regKey1.SetValue(Trim$(ChName), Trim$(TextBoxChannelURL.Text), RegistryValueKind.String)
         regKey1.Close()
 
-        ' Index 0 puts the new channel at the top of the main window's list. This runs only after
-        ' the registry write succeeds.
-        MainForm.ListBoxChannels.Items.Insert(0, Trim$(ChName))
+        ' Index 0 puts a new channel at the top of the main window's list. This runs only after
+        ' the registry write succeeds; a channel already listed keeps its place.
+        If Not MainForm.ListBoxChannels.Items.Contains(Trim$(ChName)) Then MainForm.ListBoxChannels.Items.Insert(0, Trim$(ChName))
 
         Return isDone
 

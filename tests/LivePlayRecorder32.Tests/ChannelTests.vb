@@ -17,6 +17,8 @@ Public Class ChannelTests
     Public Sub AddAsksForNameUrlAndKindThenStoresTheChannelAtTheTop()
         Ui.Run(Sub()
                    Dim form = Ui.MainWindow()
+                   ' The dialog keeps its texts between uses: this one starts as at the program's start.
+                   Global.LivePlayRecorder32.My.MyProject.Forms.AddChannelForm = Nothing
                    Dim messages As New List(Of String)
                    Ui.Answer(Sub(dialog)
                                  Dim add As AddChannelForm = CType(dialog, AddChannelForm)
@@ -34,6 +36,30 @@ Public Class ChannelTests
                    Assert.Contains(AddChannelForm_Msg_ButtonSave_Click_03_Str, messages(2))
                    Assert.Equal("T_Loop", form.ListBoxChannels.Items(0))
                    Assert.Equal("http://127.0.0.1/loop", Channels().GetValue("T_Loop"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReAddedChannelIsListedOnceWithItsNewAddressAndExitKeepsEveryChannel()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   For Each url As String In {"http://127.0.0.1/first", "http://127.0.0.1/second"}
+                       Ui.Answer(Sub(dialog)
+                                     Dim add As AddChannelForm = CType(dialog, AddChannelForm)
+                                     add.TextBoxChannelName.Text = "Twice"
+                                     add.TextBoxChannelURL.Text = url
+                                     add.RadioButtonTV.Checked = True
+                                     add.ButtonApply.PerformClick()
+                                     add.ButtonSave.PerformClick()
+                                 End Sub)
+                       form.m_ListBoxChannels_Add.PerformClick()
+                   Next
+                   Dim names() As String = form.ListBoxChannels.Items.Cast(Of String)().ToArray()
+                   Assert.Equal(names.Distinct().Count(), names.Length)
+                   Assert.Equal("T_Twice", names(0))
+                   form.Close()
+                   Assert.All(names, Sub(name) Assert.NotNull(Channels().GetValue(name)))
+                   Assert.Equal("http://127.0.0.1/second", Channels().GetValue("T_Twice"))
                End Sub)
     End Sub
 
