@@ -466,8 +466,9 @@ L0:
         TimerRecFileSize.Enabled = True
     End Sub
     Private Sub ULockControl(ByVal index_UShort As UInt16)
-        ' Both limit timers are stopped, whichever one LockControl started.
-        If LimitedMaxLength_Int < LimitedCompareLength_Int Or RecordTimeLength.AccountedSeconds_UInteger > 0 Then
+        ' Both limit timers are stopped, whichever one LockControl started (it made the stopwatch
+        ' then), even when the time length was changed during the recording.
+        If WatchRecTime IsNot Nothing Then
             WatchRecTime.Stop()
             WatchRecTime = Nothing
             TimerTrialVersionLimited.Enabled = False 'Trial Version Record Time Count 

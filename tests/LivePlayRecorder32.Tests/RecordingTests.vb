@@ -206,4 +206,28 @@ Public Class RecordingTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StoppingUnlocksTheButtonsWhenTheTimeLengthWasSetDuringTheRecording()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   NewRecordingsFolder(form)
+                   RecordTimeLength = Nothing
+                   form.ButtonRecVoice.PerformClick()
+                   Assert.False(form.ButtonRecScreen.Enabled)
+                   Ui.Answer(Sub(dialog)
+                                 Dim length As Global.LivePlayRecorder32.RecordTimeLengthForm = CType(dialog, Global.LivePlayRecorder32.RecordTimeLengthForm)
+                                 length.ComboBoxRecordTimeLengthSecond.Text = "3"
+                                 length.ButtonOK.PerformClick()
+                             End Sub)
+                   form.m_M_RecordTimeLength.PerformClick()
+                   Assert.Equal(3UI, RecordTimeLength.AccountedSeconds_UInteger)
+                   Dim message = Ui.AnswerMessage()
+                   form.ButtonRecVoice.PerformClick()
+                   Assert.Null(message())
+                   Assert.Equal(Global.LivePlayRecorder32.ModuleLanguage.MainForm_ButtonRecVoiceStart_Text_Str, form.ButtonRecVoice.Text)
+                   Assert.True(form.ButtonRecScreen.Enabled AndAlso form.ButtonRecTVCam.Enabled)
+                   RecordTimeLength = Nothing
+               End Sub)
+    End Sub
+
 End Class
