@@ -15,6 +15,16 @@ Public Class RecordingTests
         Return TestMedia.Read(Path.Combine(MainFormSet.RecFilePath_String, form.FileListBoxRecFileList.FileName), header)
     End Function
 
+    ''' <summary>Options > Record time length: chooses the seconds and presses OK.</summary>
+    Private Shared Sub SetRecordTimeLength(ByVal form As Global.LivePlayRecorder32.MainForm, ByVal second As String)
+        Ui.Answer(Sub(dialog)
+                      Dim length As Global.LivePlayRecorder32.RecordTimeLengthForm = CType(dialog, Global.LivePlayRecorder32.RecordTimeLengthForm)
+                      length.ComboBoxRecordTimeLengthSecond.Text = second
+                      length.ButtonOK.PerformClick()
+                  End Sub)
+        form.m_M_RecordTimeLength.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub SoundButtonRecordsAWmaUntilPressedAgain()
         Ui.Run(Sub()
@@ -191,12 +201,7 @@ Public Class RecordingTests
         Ui.Run(Sub()
                    Dim form = Ui.MainWindow()
                    NewRecordingsFolder(form)
-                   Ui.Answer(Sub(dialog)
-                                 Dim length As Global.LivePlayRecorder32.RecordTimeLengthForm = CType(dialog, Global.LivePlayRecorder32.RecordTimeLengthForm)
-                                 length.ComboBoxRecordTimeLengthSecond.Text = "2"
-                                 length.ButtonOK.PerformClick()
-                             End Sub)
-                   form.m_M_RecordTimeLength.PerformClick()
+                   SetRecordTimeLength(form, "2")
                    Assert.Equal(2UI, RecordTimeLength.AccountedSeconds_UInteger)
                    Assert.Equal(2, CInt(Registry.CurrentUser.OpenSubKey("Software\LivePlayRecorder\RecordTimeLength").GetValue("Second_UShort")))
                    form.ButtonRecVoice.PerformClick()
@@ -214,12 +219,7 @@ Public Class RecordingTests
                    RecordTimeLength = Nothing
                    form.ButtonRecVoice.PerformClick()
                    Assert.False(form.ButtonRecScreen.Enabled)
-                   Ui.Answer(Sub(dialog)
-                                 Dim length As Global.LivePlayRecorder32.RecordTimeLengthForm = CType(dialog, Global.LivePlayRecorder32.RecordTimeLengthForm)
-                                 length.ComboBoxRecordTimeLengthSecond.Text = "3"
-                                 length.ButtonOK.PerformClick()
-                             End Sub)
-                   form.m_M_RecordTimeLength.PerformClick()
+                   SetRecordTimeLength(form, "3")
                    Assert.Equal(3UI, RecordTimeLength.AccountedSeconds_UInteger)
                    Dim message = Ui.AnswerMessage()
                    form.ButtonRecVoice.PerformClick()
