@@ -43,6 +43,7 @@ Public Class AboutForm
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen1 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pen1, AboutForm_ButtonCloseHotKeyUnderline_PaintX, AboutForm_ButtonCloseHotKeyUnderline_PaintY, AboutForm_ButtonCloseHotKeyUnderline_PaintX + 9, AboutForm_ButtonCloseHotKeyUnderline_PaintY)
+            pen1.Dispose()
         End If
     End Sub
 

@@ -132,6 +132,7 @@ RefreshError:
             stringphoto_pen = New Pen(Color.Black, 1)
             ' Draws an 8-pixel underline under the access key at language-dependent coordinates.
             e.Graphics.DrawLine(stringphoto_pen, AddChannelForm_ButtonSave_PaintX, AddChannelForm_ButtonSave_PaintY, AddChannelForm_ButtonSave_PaintX + 8, AddChannelForm_ButtonSave_PaintY)
+            stringphoto_pen.Dispose()
         End If
     End Sub
 
@@ -140,6 +141,7 @@ RefreshError:
         If istoDrawaccessKeyUnderline_Boolean Then
             stringphoto_pen = New Pen(Color.Black, 1)
             e.Graphics.DrawLine(stringphoto_pen, AddChannelForm_ButtonClose_PaintX, AddChannelForm_ButtonClose_PaintY, AddChannelForm_ButtonClose_PaintX + 8, AddChannelForm_ButtonClose_PaintY)
+            stringphoto_pen.Dispose()
         End If
     End Sub
 
@@ -148,6 +150,7 @@ RefreshError:
         If istoDrawaccessKeyUnderline_Boolean Then
             stringphoto_pen = New Pen(Color.Black, 1)
             e.Graphics.DrawLine(stringphoto_pen, AddChannelForm_ButtonApply_PaintX, AddChannelForm_ButtonApply_PaintY, AddChannelForm_ButtonApply_PaintX + 8, AddChannelForm_ButtonApply_PaintY)
+            stringphoto_pen.Dispose()
         End If
     End Sub
 

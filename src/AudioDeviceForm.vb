@@ -151,6 +151,7 @@ line_0:
             Dim MyPen2 As New Pen(Color.Black, 1)
             ' Draws a 9-pixel access-key underline at the stored position.
             e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonOK_PaintX), CInt(AudioDeviceForm_ButtonOK_PaintY), AudioDeviceForm_ButtonOK_PaintX + 9, CInt(AudioDeviceForm_ButtonOK_PaintY))
+            MyPen2.Dispose()
         End If
     End Sub
 
@@ -158,6 +159,7 @@ line_0:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim MyPen2 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonClose_PaintX), CInt(AudioDeviceForm_ButtonClose_PaintY), AudioDeviceForm_ButtonClose_PaintX + 9, CInt(AudioDeviceForm_ButtonClose_PaintY))
+            MyPen2.Dispose()
         End If
     End Sub
 
@@ -165,6 +167,7 @@ line_0:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim MyPen2 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonApply_PaintX), CInt(AudioDeviceForm_ButtonApply_PaintY), AudioDeviceForm_ButtonApply_PaintX + 9, CInt(AudioDeviceForm_ButtonApply_PaintY))
+            MyPen2.Dispose()
         End If
     End Sub
 

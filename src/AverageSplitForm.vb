@@ -47,6 +47,7 @@ Public Class AverageSplitForm
         If Me.SplitChunkLength_Decimal <= 0 Then Exit Sub
         Me.SplitIndex_ULong = 0
         Me.toStopSplit_Boolean = False
+        ButtonSplit.Enabled = False
         ButtonStop.Enabled = True
         ButtonClose.Enabled = False
         SaveDefinition()
@@ -81,12 +82,14 @@ Public Class AverageSplitForm
             Dim iOkResult As Boolean
             Me.bDone = True
             ' On each STOP, the next clip is started if media remains past this clip's MarkOut and
-            ' Stop was not pressed. Otherwise the batch ends and the buttons are restored.
+            ' Stop was not pressed. Otherwise the batch ends, the buttons are restored and the stop
+            ' flag is cleared, so Split can start a new batch.
             If (Me.MarkOut_Decimal < Me.MediaDuration_Decimal) And Not Me.toStopSplit_Boolean Then
                 Me.SplitIndex_ULong = Me.SplitIndex_ULong + 1
                 iOkResult = SplitIt(Me.SplitIndex_ULong)
             Else
                 Timer1.Enabled = False
+                Me.toStopSplit_Boolean = False
                 LabelSplitState.Text = AverageSplitForm_LabelSplitState_Stop_Text_Str
                 MainForm.FileListBoxRecFileList.Refresh()
                 ButtonSplit.Enabled = True
@@ -188,6 +191,7 @@ L0:
         SplitMediaFile.Hour_UShort = MySubKey.GetValue("Hour_UShort")
         SplitMediaFile.Minute_UShort = MySubKey.GetValue("Minute_UShort")
         SplitMediaFile.Second_UShort = MySubKey.GetValue("Second_UShort")
+        MySubKey.Close()
 L0:
     End Sub
 
@@ -238,6 +242,7 @@ L0:
             Dim UnderlinePen As Pen
             UnderlinePen = New Pen(Color.Black, 1.0F)
             e.Graphics.DrawLine(UnderlinePen, AverageSplitForm_ButtonSplit_PaintX, AverageSplitForm_ButtonSplit_PaintY, AverageSplitForm_ButtonSplit_PaintX + 9, AverageSplitForm_ButtonSplit_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
@@ -246,6 +251,7 @@ L0:
             Dim UnderlinePen As Pen
             UnderlinePen = New Pen(Color.Black, 1.0F)
             e.Graphics.DrawLine(UnderlinePen, AverageSplitForm_ButtonStop_PaintX, AverageSplitForm_ButtonStop_PaintY, AverageSplitForm_ButtonStop_PaintX + 9, AverageSplitForm_ButtonStop_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
@@ -254,6 +260,7 @@ L0:
             Dim UnderlinePen As Pen
             UnderlinePen = New Pen(Color.Black, 1.0F)
             e.Graphics.DrawLine(UnderlinePen, AverageSplitForm_ButtonClose_PaintX, AverageSplitForm_ButtonClose_PaintY, AverageSplitForm_ButtonClose_PaintX + 9, AverageSplitForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -106,6 +106,7 @@ SaveDefinitionError:
             Dim myPen As Pen = New Pen(Pens.Black.Color, 1)
             ' Draws a 9-pixel underline beneath the access key.
             e.Graphics.DrawLine(myPen, CameraDeviceForm_ButtonOK_PaintX, CameraDeviceForm_ButtonOK_PaintY, CameraDeviceForm_ButtonOK_PaintX + 9, CameraDeviceForm_ButtonOK_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 
@@ -113,6 +114,7 @@ SaveDefinitionError:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim myPen As Pen = New Pen(Pens.Black.Color, 1)
             e.Graphics.DrawLine(myPen, CameraDeviceForm_ButtonClose_PaintX, CameraDeviceForm_ButtonClose_PaintY, CameraDeviceForm_ButtonClose_PaintX + 9, CameraDeviceForm_ButtonClose_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 
@@ -120,6 +122,7 @@ SaveDefinitionError:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim myPen As Pen = New Pen(Pens.Black.Color, 1)
             e.Graphics.DrawLine(myPen, CameraDeviceForm_ButtonApply_PaintX, CameraDeviceForm_ButtonApply_PaintY, CameraDeviceForm_ButtonApply_PaintX + 9, CameraDeviceForm_ButtonApply_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 

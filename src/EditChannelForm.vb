@@ -76,10 +76,12 @@ Public Class EditChannelForm
         On Error GoTo ErrHand
 
         If Trim(TextBoxChannelName.Text).Length = 0 Then
+            bResult = False
             MessageBox.Show(EditChannelForm_Msg_ButtonSave_Click_01_Str & Space(100), MyApp.Msg_BoxTitle_String)
             Return bResult
         End If
         If Trim(TextBoxChannelURL.Text).Length = 0 Then
+            bResult = False
             MessageBox.Show(EditChannelForm_Msg_ButtonSave_Click_02_Str & Space(100), MyApp.Msg_BoxTitle_String)
             Return bResult
         End If
@@ -115,9 +117,11 @@ Public Class EditChannelForm
             toBeEditedChannelIndex_Integer = EditedIndex_Integer
 
             regkey = Registry.CurrentUser.OpenSubKey("Software\LivePlayRecorder\Channels", True)
-            ' Runs only when the name or type changed. The new value is written first, so deleting
-            ' the old name here never removes the entry just saved.
+            ' Runs only when the name or type changed. The new value is written first; where only
+            ' the letter case changed, the registry takes both names as one, so the delete removes
+            ' the entry just saved and it is written again.
             regkey.DeleteValue(toBeEditedChannelName_String)
+            If String.Compare(toBeEditedChannelName_String, Trim(strWork), True) = 0 Then regkey.SetValue(Trim(strWork), Trim(TextBoxChannelURL.Text), RegistryValueKind.String)
             regkey.Close()
         End If
 
@@ -136,6 +140,7 @@ ErrHand:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen As Pen = New Pen(Drawing.Color.Black, 1)
             e.Graphics.DrawLine(pen, EditChannelForm_ButtonSave_PaintX, EditChannelForm_ButtonSave_PaintY, EditChannelForm_ButtonSave_PaintX + 8, EditChannelForm_ButtonSave_PaintY)
+            pen.Dispose()
 
         End If
     End Sub
@@ -144,6 +149,7 @@ ErrHand:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen As Pen = New Pen(Drawing.Color.Black, 1)
             e.Graphics.DrawLine(pen, EditChannelForm_ButtonClose_PaintX, EditChannelForm_ButtonClose_PaintY, EditChannelForm_ButtonClose_PaintX + 8, EditChannelForm_ButtonClose_PaintY)
+            pen.Dispose()
 
         End If
     End Sub
@@ -152,6 +158,7 @@ ErrHand:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen As Pen = New Pen(Drawing.Color.Black, 1)
             e.Graphics.DrawLine(pen, EditChannelForm_ButtonApply_PaintX, EditChannelForm_ButtonApply_PaintY, EditChannelForm_ButtonApply_PaintX + 8, EditChannelForm_ButtonApply_PaintY)
+            pen.Dispose()
 
         End If
     End Sub

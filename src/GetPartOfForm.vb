@@ -186,6 +186,7 @@ Class GetPartOfForm
 
         toStopSplit_Boolean = False
 
+        ButtonSplit.Enabled = False
         ButtonStop.Enabled = True
         ButtonClose.Enabled = False
 
@@ -250,7 +251,9 @@ Class GetPartOfForm
             Application.DoEvents()
         End While
 
-        ' Reached whether the cut finished or was stopped.
+        ' Reached whether the cut finished or was stopped. The flag the STOPPED event set is
+        ' cleared, so Split can cut again.
+        toStopSplit_Boolean = False
         ProgressBar.Value = 100
 
         LabelSplitState.Text = AverageSplitForm_LabelSplitState_Stop_Text_Str
@@ -312,6 +315,7 @@ Class GetPartOfForm
         If istoDrawaccessKeyUnderline_Boolean = True Then
             Dim p As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(p, GetPartOfForm_ButtonSplit_PaintX, GetPartOfForm_ButtonSplit_PaintY, GetPartOfForm_ButtonSplit_PaintX + 9, GetPartOfForm_ButtonSplit_PaintY)
+            p.Dispose()
         End If
     End Sub
 
@@ -319,6 +323,7 @@ Class GetPartOfForm
         If istoDrawaccessKeyUnderline_Boolean = True Then
             Dim p As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(p, GetPartOfForm_ButtonStop_PaintX, GetPartOfForm_ButtonStop_PaintY, GetPartOfForm_ButtonStop_PaintX + 9, GetPartOfForm_ButtonStop_PaintY)
+            p.Dispose()
         End If
     End Sub
 
@@ -326,6 +331,7 @@ Class GetPartOfForm
         If istoDrawaccessKeyUnderline_Boolean = True Then
             Dim p As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(p, GetPartOfForm_ButtonClose_PaintX, GetPartOfForm_ButtonClose_PaintY, GetPartOfForm_ButtonClose_PaintX + 9, GetPartOfForm_ButtonClose_PaintY)
+            p.Dispose()
         End If
     End Sub
 

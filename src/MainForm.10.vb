@@ -241,9 +241,10 @@ L0:
 
                 myRead = myStreamReader.ReadLine()
                 ' Comparing a String with <> Nothing treats Nothing as "", so both end of file and
-                ' empty lines fail this test. Only non-empty lines are counted.
+                ' empty lines fail this test. Only non-empty lines are counted and kept, one after
+                ' another.
                 If (myRead <> Nothing) AndAlso (myRead.Length > 0) Then
-                    myArray(myloop) = myRead
+                    myArray(myReadLineCount) = myRead
                     myReadLineCount = myReadLineCount + 1
                 End If
 
@@ -274,9 +275,9 @@ L0:
         ' exist.
         myRegKey = Registry.CurrentUser.OpenSubKey("Software\LivePlayRecorder\Channels", True)
         ' Pairs are taken from slots 1 and 2, 3 and 4, and so on. With 5 counted lines, the loop
-        ' writes slots 1/2 and 3/4. SetValue overwrites a value of the same name, so a repeated
-        ' channel name keeps its last URL.
-        For myloop = 1 To myReadLineCount - 1 Step 2
+        ' writes slots 1/2 and 3/4; with 6, a last name without its URL is left out. SetValue
+        ' overwrites a value of the same name, so a repeated channel name keeps its last URL.
+        For myloop = 1 To myReadLineCount - 2 Step 2
             myRegKey.SetValue(myArray(myloop), myArray(myloop + 1), RegistryValueKind.String)
         Next
 

@@ -8,8 +8,9 @@ Partial Public Class MainForm
 #Region "Event-Handling Code - Module First"
 
     ''' <summary>
-    ''' Any error in this handler jumps to L2 and leaves the navigation uncancelled. That includes
-    ''' Substring on a URL shorter than the prefix being tested.
+    ''' Any error in this handler jumps to L2 and leaves the navigation uncancelled. The site
+    ''' prefixes are tested with StartsWith, so a URL shorter than a prefix goes on to the tests
+    ''' below.
     ''' </summary>
     Private Sub WebBrowserAds_Navigating(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles WebBrowserAds.Navigating
         On Error GoTo L2
@@ -22,15 +23,15 @@ Partial Public Class MainForm
         ElseIf e.Url.ToString = CStr(AdsCurrentUrl_String(1)) Then
             Exit Sub '官方网站页面没有真正Navigating，点击了新闻写文章的链接，故不处理
             '官方网站自循环已经被放行，故可仅提防其他网站循环，提防http有写前缀的，提防conten通过res命令行显示
-        ElseIf e.Url.ToString.Substring(0, 21) = "http://www.sw.example" = True Then '出现ADS的Navigating时立即跳转到新页面，故前21个后字符将不同
+        ElseIf e.Url.ToString.StartsWith("http://www.sw.example") = True Then '出现ADS的Navigating时立即跳转到新页面，故前21个后字符将不同
             Exit Sub 'goURL出现后立即跳转，第20个字符表现出将不同
-        ElseIf e.Url.ToString.Substring(0, 22) = "http://www.dev.example" = True Then
+        ElseIf e.Url.ToString.StartsWith("http://www.dev.example") = True Then
             Exit Sub
-        ElseIf e.Url.ToString.Substring(0, 24) = "http://www.voice.example" = True Then
+        ElseIf e.Url.ToString.StartsWith("http://www.voice.example") = True Then
             Exit Sub
-        ElseIf e.Url.ToString.Substring(0, 25) = "http://www.listen.example" = True Then
+        ElseIf e.Url.ToString.StartsWith("http://www.listen.example") = True Then
             Exit Sub
-        ElseIf e.Url.ToString.Substring(0, 31) = "http://www.mediacapture.example" = True Then
+        ElseIf e.Url.ToString.StartsWith("http://www.mediacapture.example") = True Then
             Exit Sub
 
             '放行以res://开头的此开源语句
@@ -271,6 +272,7 @@ L0:
         RecordTimeLength.Hour_UShort = SubKey.GetValue("Hour_UShort")
         RecordTimeLength.Minute_UShort = SubKey.GetValue("Minute_UShort")
         RecordTimeLength.Second_UShort = SubKey.GetValue("Second_UShort")
+        SubKey.Close()
 
         ' Example: 1 day, 2 h, 3 min, 4 s gives 86400 + 7200 + 180 + 4 = 93784 seconds.
         RecordTimeLength.AccountedSeconds_UInteger = RecordTimeLength.Day_UShort * 24 * 3600 + RecordTimeLength.Hour_UShort * 3600 + RecordTimeLength.Minute_UShort * 60 + RecordTimeLength.Second_UShort '不可被sleep，故在TeimrTick中使用stopwatch，故其转换为毫秒

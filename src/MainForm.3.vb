@@ -358,11 +358,13 @@ Label_Err:
         For K_Integer = 1 To ChannelsAccount_Integer
             ChannelsName_String(K_Integer) = CType(ListBoxChannels.Items(K_Integer - 1), String)
             ChannelsURL_String(K_Integer) = SubKey.GetValue(ChannelsName_String(K_Integer))
-            SubKey.DeleteValue(ChannelsName_String(K_Integer))
+            SubKey.DeleteValue(ChannelsName_String(K_Integer), False)
         Next K_Integer
 
+        ' A name's second listing, or a name with no stored value, has no URL here and is not
+        ' written.
         For K_Integer = 1 To ChannelsAccount_Integer
-            SubKey.SetValue(ChannelsName_String(K_Integer), ChannelsURL_String(K_Integer), RegistryValueKind.String)
+            If ChannelsURL_String(K_Integer) IsNot Nothing Then SubKey.SetValue(ChannelsName_String(K_Integer), ChannelsURL_String(K_Integer), RegistryValueKind.String)
         Next K_Integer
 
         SubKey.Close()

@@ -96,6 +96,7 @@ Err_Proc:
         RecScreenSet.Height_Integer = appKey.GetValue("Height_Integer")
         RecScreenSet.Left_Integer = appKey.GetValue("Left_Integer")
         RecScreenSet.Width_Integer = appKey.GetValue("Width_Integer")
+        appKey.Close()
         Exit Sub
 Err_Proc:
 

@@ -213,7 +213,7 @@ Partial Public Class MainForm
         Me.Direction_String = "RD"
 
         ' The encoder is re-initialised on every pass. A True result from StartRec_AV means try
-        ' again; only False ends the loop, and there is no attempt limit.
+        ' again; False ends the loop, and it gives up once the window has swung out and back.
         Do
 
             ini_AV_Encoder_Boolean(AV_Index_Integer, OutputSizeW_Integer, OutputSizeH_Integer)
@@ -222,7 +222,9 @@ Partial Public Class MainForm
                 i = i + 1
                 ' After 21 failed attempts the count resets, the window moves up one pixel and the
                 ' nudge direction flips, so the window swings back instead of drifting off screen.
+                ' After 21 more on the way back, it gives up.
                 If i > 20 Then
+                    If Me.Direction_String = "LU" Then Exit Do
                     i = 0
                     Me.Top = Me.Top - 1
                     If Me.Direction_String = "RD" Then

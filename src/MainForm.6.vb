@@ -85,9 +85,9 @@ Partial Public Class MainForm
 
         If OptionsSet.RestrictMouseAreaOnScreen_Boolean Then
 
-            ' Each of the four coordinates keeps its last five characters after zero padding, so
-            ' 16 becomes "00016".
-            Dim MouseScope_String As String = "MouseScope" & (("00000" & Restrict_Left_Integer.ToString).Substring(("00000" & Restrict_Left_Integer.ToString).Length - 5, 5)) & (("00000" & Restrict_Top_Integer.ToString).Substring(("00000" & Restrict_Top_Integer.ToString).Length - 5, 5)) & (("00000" & Restrict_Left_Plus_Width_Integer.ToString).Substring(("00000" & Restrict_Left_Plus_Width_Integer.ToString).Length - 5, 5)) & (("00000" & Restrict_Top_Plus_Height_Integer.ToString).Substring(("00000" & Restrict_Top_Plus_Height_Integer.ToString).Length - 5, 5))
+            ' Each of the four coordinates is a five-character field, zero-padded, so 16 becomes
+            ' "00016"; a negative value keeps its sign in front, so -12 becomes "-0012".
+            Dim MouseScope_String As String = "MouseScope" & Format(Restrict_Left_Integer, "00000;-0000") & Format(Restrict_Top_Integer, "00000;-0000") & Format(Restrict_Left_Plus_Width_Integer, "00000;-0000") & Format(Restrict_Top_Plus_Height_Integer, "00000;-0000")
 
 
             TimerRestricMouse.Enabled = True
@@ -169,7 +169,7 @@ again:
         lngRes = 0
         lngRes = StartRec_AS(RecScreenSet.Top_Integer, RecScreenSet.Left_Integer, RecScreenSet.Height_Integer, RecScreenSet.Width_Integer)
 
-        ' A nonzero result falls through and retries with no limit.
+        ' A nonzero result falls through and retries, at most 20 times.
         If lngRes = 0 Then Exit Sub
 
 ContinueLbl:
@@ -181,6 +181,8 @@ ContinueLbl:
         Label1.Text = RetryCount_UInteger
 
         RetryCount_UInteger = RetryCount_UInteger + 1
+        ' Gives up after 21 failed starts, as StartRec_AV_Pre turns back after 21.
+        If RetryCount_UInteger > 20 Then Exit Sub
         GoTo again
     End Sub
 

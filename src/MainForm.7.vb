@@ -151,8 +151,8 @@ Partial Public Class MainForm
         If OptionsSet.RestrictMouseAreaOnScreen_Boolean = True Then
             Dim Para1_String As String
             ' Each coordinate becomes a five-character field, zero-padded on the left, so values
-            ' must fit in five characters. For example, 90 becomes "00090".
-            Para1_String = "MouseScope" & Strings.Right("00000" & Restrict_Left_Integer, 5) & Strings.Right("00000" & Restrict_Top_Integer, 5) & Strings.Right("00000" & Restrict_Left_Plus_Width_Integer, 5) & Strings.Right("00000" & Restrict_Top_Plus_Height_Integer, 5)
+            ' must fit in five characters. For example, 90 becomes "00090" and -10 "-0010".
+            Para1_String = "MouseScope" & Format(Restrict_Left_Integer, "00000;-0000") & Format(Restrict_Top_Integer, "00000;-0000") & Format(Restrict_Left_Plus_Width_Integer, "00000;-0000") & Format(Restrict_Top_Plus_Height_Integer, "00000;-0000")
             ' The restriction timer runs whenever the option is on, but the helper process starts
             ' only if its executable is present.
             TimerRestricMouse.Enabled = True

@@ -273,7 +273,7 @@ ShowErr:
 
         ' A positive duration is treated as seekable media, so pause and both seek buttons get
         ' their active images. Each Tag is set to the same number as its image suffix.
-        If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying And AxWindowsMediaPlayer1.currentMedia.duration > 0 Then
+        If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying AndAlso AxWindowsMediaPlayer1.currentMedia.duration > 0 Then
             ButtonPlay.Image = My.Resources.Play2
             ButtonPlay.ToolTipText = MainForm_ButtonPlay_Pause_Tip_Str
             ButtonPlay.Tag = 2
@@ -290,7 +290,7 @@ ShowErr:
         ' A zero duration is treated as a live stream. Play stays on its first image and the seek
         ' buttons stay inactive, but the timers still run. The progress marker is pinned to the
         ' start of its track.
-        If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying And AxWindowsMediaPlayer1.currentMedia.duration = 0 Then
+        If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying AndAlso AxWindowsMediaPlayer1.currentMedia.duration = 0 Then
             ButtonPlay.Image = My.Resources.Play1
             ButtonPlay.Tag = 1
             ButtonPlay.ToolTipText = MainForm_ButtonPlay_Play_Tip_Str

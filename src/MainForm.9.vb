@@ -66,6 +66,7 @@ Partial Public Class MainForm
             Else
                 e.Graphics.DrawLine(pen00, MainForm_ButtonRecScreenStop_PaintX, MainForm_ButtonRecScreenStop_PaintY, MainForm_ButtonRecScreenStop_PaintX + 9, MainForm_ButtonRecScreenStop_PaintY)
             End If
+            pen00.Dispose()
         End If
     End Sub
     Private Sub ButtonRecVideo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonRecTVCam.Paint
@@ -76,6 +77,7 @@ Partial Public Class MainForm
             Else
                 e.Graphics.DrawLine(pen00, MainForm_ButtonRecTVCamStop_PaintX, MainForm_ButtonRecTVCamStop_PaintY, MainForm_ButtonRecTVCamStop_PaintX + 9, MainForm_ButtonRecTVCamStop_PaintY)
             End If
+            pen00.Dispose()
         End If
     End Sub
     Private Sub ButtonRecVoice_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonRecVoice.Paint
@@ -86,6 +88,7 @@ Partial Public Class MainForm
             Else
                 e.Graphics.DrawLine(pen00, MainForm_ButtonRecAudioStop_PaintX, MainForm_ButtonRecAudioStop_PaintY, MainForm_ButtonRecAudioStop_PaintX + 9, MainForm_ButtonRecAudioStop_PaintY)
             End If
+            pen00.Dispose()
         End If
     End Sub
 
@@ -312,6 +315,8 @@ L0:
             End If
 
         Next
+        ' When every item from the stored index on is empty, the next tick starts again at 0.
+        If i > 7 Then MediaInfo_UShort = 0
     End Sub
 
     Private Sub LabelPlayingTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

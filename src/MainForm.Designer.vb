@@ -489,7 +489,7 @@ Partial Class MainForm
         Me.ButtonRecScreen.Name = "ButtonRecScreen"
         Me.ButtonRecScreen.Size = New System.Drawing.Size(100, 30)
         Me.ButtonRecScreen.TabIndex = 20
-        Me.ButtonRecScreen.Text = "(S)Rec Screen"
+        Me.ButtonRecScreen.Text = "(&S)Rec Screen"
         Me.ButtonRecScreen.UseVisualStyleBackColor = False
         '
         'ButtonRecTVCam

@@ -46,8 +46,8 @@ Module ModuleFirst
     Public Declare Function GlobalAddAtom Lib "kernel32.dll" Alias "GlobalAddAtomA" (ByVal lpString As String) As Short
     Public Declare Function GlobalDeleteAtom Lib "kernel32" (ByVal nAtom As Integer) As Integer
 
-    Public Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Long, ByVal bInheritHandle As Long, ByVal dwProcessId As Long) As Long
-    Public Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Long) As Long
+    Public Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessId As Integer) As Integer
+    Public Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
     Public Const PROCESS_TERMINATE As Integer = &H1
 
     Public Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Long
@@ -130,6 +130,7 @@ Module ModuleFirst
             OS_Bit_UInt16 = 32
         Else
             OS_Bit_UInt16 = 64
+            objView.Close()
         End If
 
         ' These two flags are reset on each call but OS_UInt16 is not. A 9x major other than 4, or

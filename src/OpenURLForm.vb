@@ -68,6 +68,7 @@ Public Class OpenURLForm
             ' This draws a 9-pixel access-key underline at the stored position, only when the flag
             ' is set.
             e.Graphics.DrawLine(pen1, OpenURLForm_ButtonOK_PaintX, OpenURLForm_ButtonOK_PaintY, OpenURLForm_ButtonOK_PaintX + 9, OpenURLForm_ButtonOK_PaintY)
+            pen1.Dispose()
         End If
 
     End Sub
@@ -77,6 +78,7 @@ Public Class OpenURLForm
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen1 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pen1, OpenURLForm_ButtonCancel_PaintX, OpenURLForm_ButtonCancel_PaintY, OpenURLForm_ButtonCancel_PaintX + 9, OpenURLForm_ButtonCancel_PaintY)
+            pen1.Dispose()
         End If
 
     End Sub
@@ -86,6 +88,7 @@ Public Class OpenURLForm
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen1 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pen1, OpenURLForm_ButtonBrowse_PaintX, OpenURLForm_ButtonBrowse_PaintY, OpenURLForm_ButtonBrowse_PaintX + 9, OpenURLForm_ButtonBrowse_PaintY)
+            pen1.Dispose()
         End If
 
     End Sub

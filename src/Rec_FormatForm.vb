@@ -295,7 +295,7 @@ Public Class Rec_FormatForm
         If SaveDefinition() Then Me.ButtonApply.Enabled = False
     End Sub
     Private Function SaveDefinition() As Boolean
-        ' The result defaults to True, and only the L0 handler sets it to False.
+        ' The result defaults to True; an encoder setup failure and the L0 handler give False.
         SaveDefinition = True
         ' Any exception jumps to L0, which returns False and shows the generic message. OK then
         ' keeps the form open, and Apply stays enabled.
@@ -317,7 +317,7 @@ Public Class Rec_FormatForm
                 ' An encoder setup failure shows its own message instead of going through L0.
                 If Not ini_A_Encoder_Boolean(A_Index_Integer) Then
                     MessageBox.Show(ini_A_Encoder_Failed_Msg_String, MyApp.Msg_BoxTitle_String)
-                    Exit Function
+                    Return False
                 End If
 
                 ' Reached only after the encoder accepted the new index.
@@ -330,7 +330,7 @@ Public Class Rec_FormatForm
                 Next
                 If Not ini_AV_Encoder_Boolean(AV_Index_Integer, 0, 0) Then
                     MessageBox.Show(ini_AV_Encoder_Failed_Msg_String, MyApp.Msg_BoxTitle_String)
-                    Exit Function
+                    Return False
                 End If
                 MainForm.ButtonTextAndTip("TV", 0)
             Case Is = "Rec_Screen"
@@ -341,7 +341,7 @@ Public Class Rec_FormatForm
                 Next
                 If Not ini_AS_Encoder_Boolean(AS_Index_Integer, 0, 0) Then
                     MessageBox.Show(ini_AS_Encoder_Failed_Msg_String, MyApp.Msg_BoxTitle_String)
-                    Exit Function
+                    Return False
                 End If
                 MainForm.ButtonTextAndTip("Screen", 0)
             Case Is = "Rec_Cam"
@@ -407,18 +407,21 @@ L0:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
             e.Graphics.DrawLine(myPen, Rec_FormatForm_ButtonOK_PaintX, Rec_FormatForm_ButtonOK_PaintY, Rec_FormatForm_ButtonOK_PaintX + 9, Rec_FormatForm_ButtonOK_PaintY)
+            myPen.Dispose()
         End If
     End Sub
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
             e.Graphics.DrawLine(myPen, Rec_FormatForm_ButtonClose_PaintX, Rec_FormatForm_ButtonClose_PaintY, Rec_FormatForm_ButtonClose_PaintX + 9, Rec_FormatForm_ButtonClose_PaintY)
+            myPen.Dispose()
         End If
     End Sub
     Private Sub ButtonApply_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
             e.Graphics.DrawLine(myPen, Rec_FormatForm_ButtonApply_PaintX, Rec_FormatForm_ButtonApply_PaintY, Rec_FormatForm_ButtonApply_PaintX + 9, Rec_FormatForm_ButtonApply_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 

@@ -132,7 +132,7 @@ Partial Class RecordTimeLengthForm
         Me.LabelRecordTimeLengthDay.Name = "LabelRecordTimeLengthDay"
         Me.LabelRecordTimeLengthDay.Size = New System.Drawing.Size(70, 17)
         Me.LabelRecordTimeLengthDay.TabIndex = 25
-        Me.LabelRecordTimeLengthDay.Text = "Second"
+        Me.LabelRecordTimeLengthDay.Text = "Day"
         Me.LabelRecordTimeLengthDay.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'ComboBoxRecordTimeLengthDay

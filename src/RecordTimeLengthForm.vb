@@ -66,6 +66,7 @@ Public Class RecordTimeLengthForm
             Dim _myPen As Pen
             _myPen = New Pen(Color.Black, 1)
             e.Graphics.DrawLine(_myPen, RecordTimeLengthForm_ButtonSave_PaintX, RecordTimeLengthForm_ButtonSave_PaintY, RecordTimeLengthForm_ButtonSave_PaintX + 9, RecordTimeLengthForm_ButtonSave_PaintY)
+            _myPen.Dispose()
         End If
     End Sub
 
@@ -74,6 +75,7 @@ Public Class RecordTimeLengthForm
             Dim _myPen As Pen
             _myPen = New Pen(Color.Black, 1)
             e.Graphics.DrawLine(_myPen, RecordTimeLengthForm_ButtonClose_PaintX, RecordTimeLengthForm_ButtonClose_PaintY, RecordTimeLengthForm_ButtonClose_PaintX + 9, RecordTimeLengthForm_ButtonClose_PaintY)
+            _myPen.Dispose()
         End If
     End Sub
 
@@ -82,6 +84,7 @@ Public Class RecordTimeLengthForm
             Dim _myPen As Pen
             _myPen = New Pen(Color.Black, 1)
             e.Graphics.DrawLine(_myPen, RecordTimeLengthForm_ButtonApply_PaintX, RecordTimeLengthForm_ButtonApply_PaintY, RecordTimeLengthForm_ButtonApply_PaintX + 9, RecordTimeLengthForm_ButtonApply_PaintY)
+            _myPen.Dispose()
         End If
     End Sub
 

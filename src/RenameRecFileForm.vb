@@ -67,6 +67,7 @@ ErrHand:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen1 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pen1, RenameRecFileForm_ButtonOK_PaintX, RenameRecFileForm_ButtonOK_PaintY, RenameRecFileForm_ButtonOK_PaintX + 9, RenameRecFileForm_ButtonOK_PaintY)
+            pen1.Dispose()
         End If
     End Sub
 
@@ -74,6 +75,7 @@ ErrHand:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen1 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pen1, RenameRecFileForm_ButtonClose_PaintX, RenameRecFileForm_ButtonClose_PaintY, RenameRecFileForm_ButtonClose_PaintX + 9, RenameRecFileForm_ButtonClose_PaintY)
+            pen1.Dispose()
         End If
     End Sub
 
@@ -81,6 +83,7 @@ ErrHand:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim pen1 As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pen1, RenameRecFileForm_ButtonApply_PaintX, RenameRecFileForm_ButtonApply_PaintY, RenameRecFileForm_ButtonApply_PaintX + 9, RenameRecFileForm_ButtonApply_PaintY)
+            pen1.Dispose()
         End If
     End Sub
 

@@ -58,6 +58,7 @@ Public Class SplitMediaFileForm
         End If
         SplitIndex_ULong = 0
         toStopSplit_Boolean = False
+        ButtonSplit.Enabled = False
         ButtonStop.Enabled = True
         ButtonClose.Enabled = False
         ' Saves the length before splitting begins, so the choice is kept even if the split is
@@ -101,12 +102,13 @@ Public Class SplitMediaFileForm
         If enumState = WMEncoderLib.WMENC_BASICEDIT_STATE.WMENC_BASICEDIT_STOP Then
             bDone = True
             ' Keeps chaining clips until the last MarkOut reaches the media duration, or until
-            ' Stop has set the flag.
+            ' Stop has set the flag, which the end of the batch clears again.
             If MarkOut_Decimal < MediaDuration_Decimal And toStopSplit_Boolean = False Then
                 SplitIndex_ULong = SplitIndex_ULong + 1
                 SplitIt(CType(SplitIndex_ULong, UShort))
             Else
                 Timer1.Enabled = False
+                toStopSplit_Boolean = False
                 LabelSplitState.Text = SplitMediaFileForm_LabelSplitState_Stop_Text_Str
 
                 ' Refreshes the file list so the new clips appear in the main window.
@@ -234,6 +236,7 @@ L0:
         SplitMediaFile.Hour_UShort = CType(reg.GetValue("Hour_UShort"), UShort)
         SplitMediaFile.Minute_UShort = CType(reg.GetValue("Minute_UShort"), UShort)
         SplitMediaFile.Second_UShort = CType(reg.GetValue("Second_UShort"), UShort)
+        reg.Close()
         Exit Sub
 L0:
     End Sub
@@ -288,6 +291,7 @@ L0:
         If istoDrawaccessKeyUnderline_Boolean = True Then
             Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
             e.Graphics.DrawLine(myPen, SplitMediaFileForm_ButtonSplit_PaintX, SplitMediaFileForm_ButtonSplit_PaintY, SplitMediaFileForm_ButtonSplit_PaintX + 9, SplitMediaFileForm_ButtonSplit_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 
@@ -295,6 +299,7 @@ L0:
         If istoDrawaccessKeyUnderline_Boolean = True Then
             Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
             e.Graphics.DrawLine(myPen, SplitMediaFileForm_ButtonStop_PaintX, SplitMediaFileForm_ButtonStop_PaintY, SplitMediaFileForm_ButtonStop_PaintX + 9, SplitMediaFileForm_ButtonStop_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 
@@ -302,6 +307,7 @@ L0:
         If istoDrawaccessKeyUnderline_Boolean = True Then
             Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
             e.Graphics.DrawLine(myPen, SplitMediaFileForm_ButtonClose_PaintX, SplitMediaFileForm_ButtonClose_PaintY, SplitMediaFileForm_ButtonClose_PaintX + 9, SplitMediaFileForm_ButtonClose_PaintY)
+            myPen.Dispose()
         End If
     End Sub
 

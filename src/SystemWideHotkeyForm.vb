@@ -379,6 +379,7 @@ End Sub
             ' This draws a 9-pixel line under the access key; for example, PaintX 10 gives a line
             ' from x 10 to 19 at PaintY.
             e.Graphics.DrawLine(pnUnder, SystemWideHotkeyForm_ButtonSave_PaintX, SystemWideHotkeyForm_ButtonSave_PaintY, SystemWideHotkeyForm_ButtonSave_PaintX + 9, SystemWideHotkeyForm_ButtonSave_PaintY)
+            pnUnder.Dispose()
 
         End If
 
@@ -392,6 +393,7 @@ End Sub
 
             Dim pnUnder As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pnUnder, SystemWideHotkeyForm_ButtonClose_PaintX, SystemWideHotkeyForm_ButtonClose_PaintY, SystemWideHotkeyForm_ButtonClose_PaintX + 9, SystemWideHotkeyForm_ButtonClose_PaintY)
+            pnUnder.Dispose()
 
         End If
 
@@ -405,6 +407,7 @@ End Sub
 
             Dim pnUnder As New Pen(Color.Black, 1)
             e.Graphics.DrawLine(pnUnder, SystemWideHotkeyForm_ButtonApply_PaintX, SystemWideHotkeyForm_ButtonApply_PaintY, SystemWideHotkeyForm_ButtonApply_PaintX + 9, SystemWideHotkeyForm_ButtonApply_PaintY)
+            pnUnder.Dispose()
 
         End If
 

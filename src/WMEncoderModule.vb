@@ -166,6 +166,8 @@ BadError:
                     AV_Index_Integer = ii
                 End If
             Next
+            ' The resized copy below is made from the chosen profile, not the last one listed.
+            AV_Pro = AV_ProColl.Item(AV_Index_Integer)
         Else
             AV_Pro = AV_ProColl.Item(AV_Index_Integer)
             AV_SrcGrp.Profile = AV_Pro
@@ -233,6 +235,8 @@ BadError:
                     AS_Index_Integer = ii
                 End If
             Next
+            ' The resized copy below is made from the chosen profile, not the last one listed.
+            AS_Pro = AS_ProColl.Item(AS_Index_Integer)
         Else
             AS_Pro = AS_ProColl.Item(AS_Index_Integer)
             AS_SrcGrp.Profile = AS_Pro

@@ -57,9 +57,19 @@ Public Class ChannelTests
                    Dim names() As String = form.ListBoxChannels.Items.Cast(Of String)().ToArray()
                    Assert.Equal(names.Distinct().Count(), names.Length)
                    Assert.Equal("T_Twice", names(0))
+                   ' A channel renamed to a name already listed is listed twice until the exit.
+                   Channels().SetValue("T_Other", "http://127.0.0.1/other")
+                   form.ListBoxChannels.Items.Insert(1, "T_Other")
+                   RightClick(form, "T_Other")
+                   Ui.Answer(Sub(dialog)
+                                 Dim edit As EditChannelForm = CType(dialog, EditChannelForm)
+                                 edit.TextBoxChannelName.Text = "Twice"
+                                 edit.ButtonSave.PerformClick()
+                             End Sub)
+                   form.m_ListBoxChannels_Edit.PerformClick()
                    form.Close()
                    Assert.All(names, Sub(name) Assert.NotNull(Channels().GetValue(name)))
-                   Assert.Equal("http://127.0.0.1/second", Channels().GetValue("T_Twice"))
+                   Assert.Equal("http://127.0.0.1/other", Channels().GetValue("T_Twice"))
                End Sub)
     End Sub
 
@@ -70,14 +80,24 @@ Public Class ChannelTests
                    Channels().SetValue("T_Old", "http://127.0.0.1/old")
                    form.ListBoxChannels.Items.Insert(1, "T_Old")
                    RightClick(form, "T_Old")
+                   Dim refused As Func(Of String) = Nothing
+                   Dim keptOpen As Boolean
                    Ui.Answer(Sub(dialog)
                                  Dim edit As EditChannelForm = CType(dialog, EditChannelForm)
                                  Assert.Equal("http://127.0.0.1/old", edit.TextBoxChannelURL.Text)
+                                 edit.TextBoxChannelName.Text = " "
+                                 refused = Ui.AnswerMessage()
+                                 edit.ButtonApply.PerformClick()
+                                 Ui.AnswerMessage()
+                                 edit.ButtonSave.PerformClick()
+                                 keptOpen = edit.Visible AndAlso edit.ButtonApply.Enabled
                                  edit.TextBoxChannelName.Text = "New"
                                  edit.RadioButtonRadio.Checked = True
                                  edit.ButtonSave.PerformClick()
                              End Sub)
                    form.m_ListBoxChannels_Edit.PerformClick()
+                   Assert.Contains(EditChannelForm_Msg_ButtonSave_Click_01_Str, refused())
+                   Assert.True(keptOpen)
                    Assert.Equal("R_New", form.ListBoxChannels.Items(1))
                    Assert.Null(Channels().GetValue("T_Old"))
                    Assert.Equal("http://127.0.0.1/old", Channels().GetValue("R_New"))
@@ -103,11 +123,14 @@ Public Class ChannelTests
                    Assert.Equal(1 + 2 * form.ListBoxChannels.Items.Count, lines.Length)
                    Assert.Equal(Channels().GetValue(lines(1)), lines(2))
 
-                   IO.File.WriteAllLines(file, {"LPRChannelList", "T_Imported", "http://127.0.0.1/imported"})
+                   ' A blank line between channels is passed over; a last name without its address is left out.
+                   IO.File.WriteAllLines(file, {"LPRChannelList", "T_Imported", "http://127.0.0.1/imported", "", "T_Next", "http://127.0.0.1/next", "T_NoAddress"})
                    Ui.Answer(Sub(dialog) Ui.ChooseFile(dialog, file))
                    form.m_ListBoxChannels_ImportChannels.PerformClick()
                    Assert.Contains("T_Imported", form.ListBoxChannels.Items.Cast(Of String)())
                    Assert.Equal("http://127.0.0.1/imported", Channels().GetValue("T_Imported"))
+                   Assert.Equal("http://127.0.0.1/next", Channels().GetValue("T_Next"))
+                   Assert.DoesNotContain(Channels().GetValueNames(), Function(name) name = "T_NoAddress" OrElse name.StartsWith("http"))
 
                    IO.File.WriteAllLines(file, {"SomethingElse", "T_Bad", "http://127.0.0.1/bad"})
                    Ui.Answer(Sub(dialog)

@@ -80,6 +80,81 @@ Public Class RecordingRuleTests
     End Sub
 
     <Fact>
+    Public Sub TvAndScreenStartsGiveUpWhileTheRecordingsFolderIsMissing()
+        Ui.Run(Sub()
+                   Dim form = Ui.MainWindow()
+                   Dim place As Point = form.Location
+                   Dim folder As String = RecordingTests.NewRecordingsFolder(form)
+                   Directory.Delete(folder)
+                   ' Each TV retry moves the window; starts that kept retrying find the folder and record.
+                   Dim moves As Integer
+                   Dim retried As EventHandler = Sub()
+                                                     moves += 1
+                                                     If moves = 200 Then Directory.CreateDirectory(folder)
+                                                 End Sub
+                   AddHandler form.LocationChanged, retried
+                   PlaybackTests.OpenVideo(30)
+                   form.ButtonRecTVCam.PerformClick()
+                   RemoveHandler form.LocationChanged, retried
+                   Assert.Equal(Global.LivePlayRecorder32.ModuleLanguage.MainForm_ButtonRecTVCamStart_Text_Str, form.ButtonRecTVCam.Text)
+                   form.ButtonStop.PerformClick()
+
+                   HotKey.RecScreen_Boolean = True
+                   HotKey.RecScreenModifiers_String = "Ctrl"
+                   HotKey.RecScreenKey_String = "F9"
+                   form.ButtonRecScreen.PerformClick()
+                   Dim failures As Integer
+                   Dim closer As New Timer With {.Interval = 20}
+                   AddHandler closer.Tick, Sub()
+                                               Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                                               If box Is Nothing Then Exit Sub
+                                               failures += 1
+                                               box.Close()
+                                               If failures = 30 Then Directory.CreateDirectory(folder)
+                                           End Sub
+                   closer.Start()
+                   Global.LivePlayRecorder32.My.MyProject.Forms.RecScreenOverlayForm.ButtonStart.PerformClick()
+                   closer.Dispose()
+                   HotKey = Nothing
+                   Assert.Equal(21, failures)
+                   Assert.Equal(Global.LivePlayRecorder32.ModuleLanguage.MainForm_ButtonRecScreenStart_Text_Str, form.ButtonRecScreen.Text)
+                   Assert.False(Directory.Exists(folder))
+                   form.Location = place
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EncodersMadeAtStartUseTheSavedFormatNotTheLastListed()
+        Ui.Run(Sub()
+                   Ui.MainWindow()
+                   Dim indexes() As Integer = {AV_Index_Integer, AS_Index_Integer}
+                   Dim lists() As ComboBox = {Global.LivePlayRecorder32.My.MyProject.Forms.Rec_FormatForm.ComboBox_AV_ALL, Global.LivePlayRecorder32.My.MyProject.Forms.Rec_FormatForm.ComboBox_AS_ALL}
+                   Dim listed() As Integer = lists.Select(Function(list) list.Items.Count).ToArray()
+                   RecFormat.Rec_AV_Format_String = "320X240 128Kbps"
+                   RecFormat.Rec_AS_Format_String = "320X240 128Kbps"
+                   Assert.True(ini_AV_Encoder_Boolean(9999, 0, 0))
+                   Assert.True(ini_AS_Encoder_Boolean(9999, 0, 0))
+                   Dim file As String = Path.Combine(TestMedia.NewFolder(), "start.wmv")
+                   For Each encoder As WMEncoderLib.WMEncoder In {AV_Encoder, AS_Encoder}
+                       encoder.File.LocalFileName = file
+                       encoder.Start()
+                       encoder.Stop()
+                       Dim header() As String = Nothing
+                       TestMedia.Read(file, header)
+                       Assert.Equal("128000", header(4))
+                   Next
+                   For i As Integer = 0 To 1
+                       While lists(i).Items.Count > listed(i)
+                           lists(i).Items.RemoveAt(listed(i))
+                       End While
+                   Next
+                   AV_Index_Integer = indexes(0) : AS_Index_Integer = indexes(1)
+                   RecFormat.Rec_AV_Format_String = Rec_AV_FormatDefault_String
+                   RecFormat.Rec_AS_Format_String = Rec_AS_FormatDefault_String
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LockingForTvFreezesTheWindowAndUnlockingFreesIt()
         Ui.Run(Sub()
                    Dim form = Ui.MainWindow()

@@ -18,7 +18,8 @@ Public Class SplitTests
         Return TestMedia.Read(file, header).Count
     End Function
 
-    Private Shared Sub AverageSplit(ByVal form As MainForm, ByVal second As String, Optional ByVal whileSplitting As Action(Of AverageSplitForm) = Nothing)
+    ''' <summary>Splits in clips of the given seconds; with whileSplitting, splits again in clips of again seconds.</summary>
+    Private Shared Sub AverageSplit(ByVal form As MainForm, ByVal second As String, Optional ByVal whileSplitting As Action(Of AverageSplitForm) = Nothing, Optional ByVal again As String = Nothing)
         Ui.Answer(Sub(dialog)
                       Dim split As AverageSplitForm = CType(dialog, AverageSplitForm)
                       split.ComboBoxSplitHour.Text = "0"
@@ -30,6 +31,8 @@ Public Class SplitTests
                           watch.Start()
                           split.ButtonSplit.PerformClick()
                           watch.Dispose()
+                          split.ComboBoxSplitSecond.Text = again
+                          split.ButtonSplit.PerformClick()
                       Else
                           split.ButtonSplit.PerformClick()
                       End If
@@ -38,16 +41,25 @@ Public Class SplitTests
         form.m_RecFileList_AverageSplit.PerformClick()
     End Sub
 
-    Private Shared Sub GetPartOf(ByVal form As MainForm, ByVal start As String, ByVal finish As String)
+    ''' <summary>Cuts each start/end pair of seconds in one dialog; gives whether Split was on while a cut ran.</summary>
+    Private Shared Function GetPartOf(ByVal form As MainForm, ParamArray spans() As String) As List(Of Boolean)
+        Dim splitOnWhileCutting As New List(Of Boolean)
         Ui.Answer(Sub(dialog)
                       Dim part As GetPartOfForm = CType(dialog, GetPartOfForm)
-                      part.ComboBoxStartSecond.Text = start
-                      part.ComboBoxEndSecond.Text = finish
-                      part.ButtonSplit.PerformClick()
+                      Dim watch As New Timer With {.Interval = 10}
+                      AddHandler watch.Tick, Sub() If part.ButtonStop.Enabled Then splitOnWhileCutting.Add(part.ButtonSplit.Enabled)
+                      watch.Start()
+                      For i As Integer = 0 To spans.Length - 1 Step 2
+                          part.ComboBoxStartSecond.Text = spans(i)
+                          part.ComboBoxEndSecond.Text = spans(i + 1)
+                          part.ButtonSplit.PerformClick()
+                      Next
+                      watch.Dispose()
                       part.ButtonClose.PerformClick()
                   End Sub)
         form.m_RecFileList_GetPartOf.PerformClick()
-    End Sub
+        Return splitOnWhileCutting
+    End Function
 
     <Fact>
     Public Sub AverageSplitWritesClipsOfTheChosenLengthAndTheRest()
@@ -71,20 +83,20 @@ Public Class SplitTests
                    Dim folder As String = SelectRecording(form, 10)
                    Assert.True(form.m_RecFileList_GetPartOf.Enabled)
                    File.WriteAllText(Path.Combine(folder, "show_001.wmv"), "taken")
-                   GetPartOf(form, "2", "5")
+                   Dim splitOnWhileCutting = GetPartOf(form, "2", "5", "7", "0")
                    Dim header() As String = Nothing
                    Dim source = TestMedia.Read(Path.Combine(folder, "show.wmv"), header)
                    Dim part = TestMedia.Read(Path.Combine(folder, "show_002.wmv"), header)
                    Assert.Equal(3, part.Count)
                    Assert.Equal(source(2), part(0))
-                   form.FileListBoxRecFileList.SelectedItem = "show.wmv"
-                   GetPartOf(form, "7", "0")
                    Assert.Equal(3, Seconds(Path.Combine(folder, "show_003.wmv")))
+                   Assert.NotEmpty(splitOnWhileCutting)
+                   Assert.DoesNotContain(True, splitOnWhileCutting)
                End Sub)
     End Sub
 
     <Fact>
-    Public Sub SplitAndCutRefuseEmptyLengthsAndSpansAndStopEndsEarly()
+    Public Sub SplitAndCutRefuseEmptyLengthsAndSpansAndStopEndsEarlyThenSplitRunsAgain()
         Ui.Run(Sub()
                    Dim form = Ui.MainWindow()
                    Dim folder As String = SelectRecording(form, 10)
@@ -92,10 +104,15 @@ Public Class SplitTests
                    GetPartOf(form, "0", "0")
                    GetPartOf(form, "5", "3")
                    Assert.Single(Directory.GetFiles(folder))
+                   Dim splitOnWhileSplitting As New List(Of Boolean)
                    AverageSplit(form, "1", Sub(split)
+                                               If split.ButtonStop.Enabled Then splitOnWhileSplitting.Add(split.ButtonSplit.Enabled)
                                                If File.Exists(Path.Combine(folder, "show_002.wmv")) AndAlso split.ButtonStop.Enabled Then split.ButtonStop.PerformClick()
-                                           End Sub)
+                                           End Sub, "5")
                    Assert.InRange(Directory.GetFiles(folder).Length, 3, 4)
+                   Assert.NotEmpty(splitOnWhileSplitting)
+                   Assert.DoesNotContain(True, splitOnWhileSplitting)
+                   Assert.Equal({5, 5}, {1, 2}.Select(Function(i) Seconds(Path.Combine(folder, "show_00" & i & ".wmv"))).ToArray())
                End Sub)
     End Sub
 
