@@ -7,12 +7,10 @@ Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        ' &H112 = 274
-        ' &HF012 = 61458
-        If m.Msg = 274 AndAlso m.WParam = 61458 AndAlso ModuleFirst.CanMoveable_Boolean = False Then
+        If m.Msg = WM_SYSCOMMAND AndAlso m.WParam = SC_DragMove AndAlso ModuleFirst.CanMoveable_Boolean = False Then
             Exit Sub
         End If
-        If m.Msg = 3 Then MinitorWindowPisition()
+        If m.Msg = WM_MOVE Then MinitorWindowPisition()
 
         If m.Msg = ModuleFirst.WM_HOTKEY Then
 
@@ -149,7 +147,7 @@ L0:
                 ' metric 69 and twice the menu height. For example, 412 - 20 - 40 - 2*4 - 2*24
                 ' gives 296. The top-down order below matters, because each control is placed from
                 ' the Bottom of the one above it.
-                AxWindowsMediaPlayer1.Height = Me.Height - LabelPlayingTime.Height - PanelButton.Height - GetSystemMetrics(69) * 2 - m_M.Height * 2
+                AxWindowsMediaPlayer1.Height = Me.Height - LabelPlayingTime.Height - PanelButton.Height - GetSystemMetrics(SM_CYDRAG) * 2 - m_M.Height * 2
                 LabelPlayingTime.Top = AxWindowsMediaPlayer1.Bottom
                 LabelMediaInfo.Top = LabelPlayingTime.Top
                 PanelButton.Top = LabelPlayingTime.Bottom
@@ -175,7 +173,7 @@ L0:
                 LinkLabelNewVersion.Top = (PanelAds.Height - LinkLabelNewVersion.Height) / 2
                 ' This branch takes 8 more pixels off the player width than the other branch and
                 ' does not resize WebBrowserAds.
-                AxWindowsMediaPlayer1.Width = Me.Width - PanelChannel.Width - PanelRecFile.Width - GetSystemMetrics(68) * 2 - 8
+                AxWindowsMediaPlayer1.Width = Me.Width - PanelChannel.Width - PanelRecFile.Width - GetSystemMetrics(SM_CXDRAG) * 2 - 8
                 PanelButton.Width = AxWindowsMediaPlayer1.Width
                 If LabelProgressBack.Width > 10 Then
                     ' Abs keeps the width non-negative when the panel is narrow. For example, 300
@@ -243,7 +241,7 @@ L0:
                 End If
             Case Else
                 AxWindowsMediaPlayer1.Top = m_M.Height
-                AxWindowsMediaPlayer1.Height = Me.Height - LabelPlayingTime.Height - PanelButton.Height - GetSystemMetrics(69) * 2 - m_M.Height * 2
+                AxWindowsMediaPlayer1.Height = Me.Height - LabelPlayingTime.Height - PanelButton.Height - GetSystemMetrics(SM_CYDRAG) * 2 - m_M.Height * 2
                 LabelPlayingTime.Top = AxWindowsMediaPlayer1.Bottom
                 LabelMediaInfo.Top = LabelPlayingTime.Top
                 PanelButton.Top = LabelPlayingTime.Bottom
@@ -263,7 +261,7 @@ L0:
                 End If
                 PictureBoxOS.Top = (PanelAds.Height - PictureBoxOS.Height) / 2
                 LinkLabelNewVersion.Top = (PanelAds.Height - LinkLabelNewVersion.Height) / 2
-                AxWindowsMediaPlayer1.Width = Me.Width - PanelChannel.Width - PanelRecFile.Width - GetSystemMetrics(68) * 2
+                AxWindowsMediaPlayer1.Width = Me.Width - PanelChannel.Width - PanelRecFile.Width - GetSystemMetrics(SM_CXDRAG) * 2
                 PanelButton.Width = AxWindowsMediaPlayer1.Width
                 If LabelProgressBack.Width > 10 Then
                     LabelProgressBack.Width = System.Math.Abs(PanelButton.Width - 230 - LabelFastForward.Width * 2)

@@ -8,10 +8,6 @@ Imports Microsoft.Win32
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' Moves the form only sideways so it stops covering the rectangle given by top T, left L,
     ''' height H and width W. If the rectangle's centre lies left of the primary screen's centre,

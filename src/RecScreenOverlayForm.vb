@@ -42,7 +42,7 @@ Public Class RecScreenOverlayForm
             ' (&H112) with &HF012 then starts a system move drag, so the whole borderless surface
             ' drags like a title bar.
             ReleaseCapture()
-            SendMessage(Me.Handle.ToInt32, &H112, &HF012, 0)
+            SendMessage(Me.Handle.ToInt32, WM_SYSCOMMAND, SC_DragMove, 0)
         End If
     End Sub
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
@@ -120,8 +120,8 @@ L0: Me.Close()
         End If
         ' Index 69 feeds the top and bottom margins and 68 feeds the left and right, so each axis
         ' gets its own system metric.
-        RecScreenOverlayFormTopMargin_Integer = GetSystemMetrics(69) : RecScreenOverlayFormBottomMargin_Integer = GetSystemMetrics(69)
-        RecScreenOverlayFormLeftMargin_Integer = GetSystemMetrics(68) : RecScreenOverlayFormRightMargin_Integer = GetSystemMetrics(68)
+        RecScreenOverlayFormTopMargin_Integer = GetSystemMetrics(SM_CYDRAG) : RecScreenOverlayFormBottomMargin_Integer = GetSystemMetrics(SM_CYDRAG)
+        RecScreenOverlayFormLeftMargin_Integer = GetSystemMetrics(SM_CXDRAG) : RecScreenOverlayFormRightMargin_Integer = GetSystemMetrics(SM_CXDRAG)
 
         ' Puts the pointer 10 px right of the left edge and 20 px below the bottom edge, outside
         ' the frame's bounds.
