@@ -41,9 +41,9 @@ Public Class AboutForm
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pen1, AboutForm_ButtonCloseHotKeyUnderline_PaintX, AboutForm_ButtonCloseHotKeyUnderline_PaintY, AboutForm_ButtonCloseHotKeyUnderline_PaintX + 9, AboutForm_ButtonCloseHotKeyUnderline_PaintY)
-            pen1.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, AboutForm_ButtonCloseHotKeyUnderline_PaintX, AboutForm_ButtonCloseHotKeyUnderline_PaintY, AboutForm_ButtonCloseHotKeyUnderline_PaintX + 9, AboutForm_ButtonCloseHotKeyUnderline_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -127,30 +127,30 @@ RefreshError:
     End Sub
 
     Private Sub ButtonSave_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonSave.Paint
-        Dim stringphoto_pen As Pen
+        Dim UnderlinePen As Pen
         If istoDrawaccessKeyUnderline_Boolean Then
-            stringphoto_pen = New Pen(Color.Black, 1)
+            UnderlinePen = New Pen(Color.Black, 1)
             ' Draws an 8-pixel underline under the access key at language-dependent coordinates.
-            e.Graphics.DrawLine(stringphoto_pen, AddChannelForm_ButtonSave_PaintX, AddChannelForm_ButtonSave_PaintY, AddChannelForm_ButtonSave_PaintX + 8, AddChannelForm_ButtonSave_PaintY)
-            stringphoto_pen.Dispose()
+            e.Graphics.DrawLine(UnderlinePen, AddChannelForm_ButtonSave_PaintX, AddChannelForm_ButtonSave_PaintY, AddChannelForm_ButtonSave_PaintX + 8, AddChannelForm_ButtonSave_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
-        Dim stringphoto_pen As Pen
+        Dim UnderlinePen As Pen
         If istoDrawaccessKeyUnderline_Boolean Then
-            stringphoto_pen = New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(stringphoto_pen, AddChannelForm_ButtonClose_PaintX, AddChannelForm_ButtonClose_PaintY, AddChannelForm_ButtonClose_PaintX + 8, AddChannelForm_ButtonClose_PaintY)
-            stringphoto_pen.Dispose()
+            UnderlinePen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, AddChannelForm_ButtonClose_PaintX, AddChannelForm_ButtonClose_PaintY, AddChannelForm_ButtonClose_PaintX + 8, AddChannelForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonApply_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
-        Dim stringphoto_pen As Pen
+        Dim UnderlinePen As Pen
         If istoDrawaccessKeyUnderline_Boolean Then
-            stringphoto_pen = New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(stringphoto_pen, AddChannelForm_ButtonApply_PaintX, AddChannelForm_ButtonApply_PaintY, AddChannelForm_ButtonApply_PaintX + 8, AddChannelForm_ButtonApply_PaintY)
-            stringphoto_pen.Dispose()
+            UnderlinePen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, AddChannelForm_ButtonApply_PaintX, AddChannelForm_ButtonApply_PaintY, AddChannelForm_ButtonApply_PaintX + 8, AddChannelForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -148,26 +148,26 @@ line_0:
 
     Private Sub ButtonOK_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOK.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim MyPen2 As New Pen(Color.Black, 1)
+            Dim UnderlinePen As New Pen(Color.Black, 1)
             ' Draws a 9-pixel access-key underline at the stored position.
-            e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonOK_PaintX), CInt(AudioDeviceForm_ButtonOK_PaintY), AudioDeviceForm_ButtonOK_PaintX + 9, CInt(AudioDeviceForm_ButtonOK_PaintY))
-            MyPen2.Dispose()
+            e.Graphics.DrawLine(UnderlinePen, CInt(AudioDeviceForm_ButtonOK_PaintX), CInt(AudioDeviceForm_ButtonOK_PaintY), AudioDeviceForm_ButtonOK_PaintX + 9, CInt(AudioDeviceForm_ButtonOK_PaintY))
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim MyPen2 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonClose_PaintX), CInt(AudioDeviceForm_ButtonClose_PaintY), AudioDeviceForm_ButtonClose_PaintX + 9, CInt(AudioDeviceForm_ButtonClose_PaintY))
-            MyPen2.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, CInt(AudioDeviceForm_ButtonClose_PaintX), CInt(AudioDeviceForm_ButtonClose_PaintY), AudioDeviceForm_ButtonClose_PaintX + 9, CInt(AudioDeviceForm_ButtonClose_PaintY))
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonApply_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim MyPen2 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(MyPen2, CInt(AudioDeviceForm_ButtonApply_PaintX), CInt(AudioDeviceForm_ButtonApply_PaintY), AudioDeviceForm_ButtonApply_PaintX + 9, CInt(AudioDeviceForm_ButtonApply_PaintY))
-            MyPen2.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, CInt(AudioDeviceForm_ButtonApply_PaintX), CInt(AudioDeviceForm_ButtonApply_PaintY), AudioDeviceForm_ButtonApply_PaintX + 9, CInt(AudioDeviceForm_ButtonApply_PaintY))
+            UnderlinePen.Dispose()
         End If
     End Sub
 

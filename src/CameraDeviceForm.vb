@@ -103,26 +103,26 @@ SaveDefinitionError:
 
     Private Sub ButtonOK_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOK.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim myPen As Pen = New Pen(Pens.Black.Color, 1)
+            Dim UnderlinePen As Pen = New Pen(Color.Black, 1)
             ' Draws a 9-pixel underline beneath the access key.
-            e.Graphics.DrawLine(myPen, CameraDeviceForm_ButtonOK_PaintX, CameraDeviceForm_ButtonOK_PaintY, CameraDeviceForm_ButtonOK_PaintX + 9, CameraDeviceForm_ButtonOK_PaintY)
-            myPen.Dispose()
+            e.Graphics.DrawLine(UnderlinePen, CameraDeviceForm_ButtonOK_PaintX, CameraDeviceForm_ButtonOK_PaintY, CameraDeviceForm_ButtonOK_PaintX + 9, CameraDeviceForm_ButtonOK_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim myPen As Pen = New Pen(Pens.Black.Color, 1)
-            e.Graphics.DrawLine(myPen, CameraDeviceForm_ButtonClose_PaintX, CameraDeviceForm_ButtonClose_PaintY, CameraDeviceForm_ButtonClose_PaintX + 9, CameraDeviceForm_ButtonClose_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, CameraDeviceForm_ButtonClose_PaintX, CameraDeviceForm_ButtonClose_PaintY, CameraDeviceForm_ButtonClose_PaintX + 9, CameraDeviceForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonApply_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim myPen As Pen = New Pen(Pens.Black.Color, 1)
-            e.Graphics.DrawLine(myPen, CameraDeviceForm_ButtonApply_PaintX, CameraDeviceForm_ButtonApply_PaintY, CameraDeviceForm_ButtonApply_PaintX + 9, CameraDeviceForm_ButtonApply_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, CameraDeviceForm_ButtonApply_PaintX, CameraDeviceForm_ButtonApply_PaintY, CameraDeviceForm_ButtonApply_PaintX + 9, CameraDeviceForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

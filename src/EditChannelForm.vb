@@ -138,27 +138,27 @@ ErrHand:
     Private Sub ButtonSave_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonSave.Paint
         ' Draws an 8-pixel access-key underline at position values kept outside this form.
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen As Pen = New Pen(Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(pen, EditChannelForm_ButtonSave_PaintX, EditChannelForm_ButtonSave_PaintY, EditChannelForm_ButtonSave_PaintX + 8, EditChannelForm_ButtonSave_PaintY)
-            pen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, EditChannelForm_ButtonSave_PaintX, EditChannelForm_ButtonSave_PaintY, EditChannelForm_ButtonSave_PaintX + 8, EditChannelForm_ButtonSave_PaintY)
+            UnderlinePen.Dispose()
 
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen As Pen = New Pen(Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(pen, EditChannelForm_ButtonClose_PaintX, EditChannelForm_ButtonClose_PaintY, EditChannelForm_ButtonClose_PaintX + 8, EditChannelForm_ButtonClose_PaintY)
-            pen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, EditChannelForm_ButtonClose_PaintX, EditChannelForm_ButtonClose_PaintY, EditChannelForm_ButtonClose_PaintX + 8, EditChannelForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
 
         End If
     End Sub
 
     Private Sub ButtonApply_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen As Pen = New Pen(Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(pen, EditChannelForm_ButtonApply_PaintX, EditChannelForm_ButtonApply_PaintY, EditChannelForm_ButtonApply_PaintX + 8, EditChannelForm_ButtonApply_PaintY)
-            pen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, EditChannelForm_ButtonApply_PaintX, EditChannelForm_ButtonApply_PaintY, EditChannelForm_ButtonApply_PaintX + 8, EditChannelForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
 
         End If
     End Sub

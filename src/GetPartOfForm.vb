@@ -313,25 +313,25 @@ Class GetPartOfForm
     Private Sub ButtonSplit_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonSplit.Paint
         ' Draws a 9-pixel line from the stored start point, only when the flag is set.
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim p As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(p, GetPartOfForm_ButtonSplit_PaintX, GetPartOfForm_ButtonSplit_PaintY, GetPartOfForm_ButtonSplit_PaintX + 9, GetPartOfForm_ButtonSplit_PaintY)
-            p.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, GetPartOfForm_ButtonSplit_PaintX, GetPartOfForm_ButtonSplit_PaintY, GetPartOfForm_ButtonSplit_PaintX + 9, GetPartOfForm_ButtonSplit_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonStop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonStop.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim p As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(p, GetPartOfForm_ButtonStop_PaintX, GetPartOfForm_ButtonStop_PaintY, GetPartOfForm_ButtonStop_PaintX + 9, GetPartOfForm_ButtonStop_PaintY)
-            p.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, GetPartOfForm_ButtonStop_PaintX, GetPartOfForm_ButtonStop_PaintY, GetPartOfForm_ButtonStop_PaintX + 9, GetPartOfForm_ButtonStop_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim p As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(p, GetPartOfForm_ButtonClose_PaintX, GetPartOfForm_ButtonClose_PaintY, GetPartOfForm_ButtonClose_PaintX + 9, GetPartOfForm_ButtonClose_PaintY)
-            p.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, GetPartOfForm_ButtonClose_PaintX, GetPartOfForm_ButtonClose_PaintY, GetPartOfForm_ButtonClose_PaintX + 9, GetPartOfForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -58,37 +58,37 @@ Partial Public Class MainForm
     End Sub
     Private Sub ButtonRecScreen_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonRecScreen.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen00 As New Pen(Color.Black, 1)
+            Dim UnderlinePen As New Pen(Color.Black, 1)
             ' Draws the access-key underline by hand as a line nine pixels long. Its coordinates
             ' depend on whether the button shows the start or the stop text.
             If ButtonRecScreen.Text = MainForm_ButtonRecScreenStart_Text_Str Then
-                e.Graphics.DrawLine(pen00, MainForm_ButtonRecScreenStart_PaintX, MainForm_ButtonRecScreenStart_PaintY, MainForm_ButtonRecScreenStart_PaintX + 9, MainForm_ButtonRecScreenStart_PaintY)
+                e.Graphics.DrawLine(UnderlinePen, MainForm_ButtonRecScreenStart_PaintX, MainForm_ButtonRecScreenStart_PaintY, MainForm_ButtonRecScreenStart_PaintX + 9, MainForm_ButtonRecScreenStart_PaintY)
             Else
-                e.Graphics.DrawLine(pen00, MainForm_ButtonRecScreenStop_PaintX, MainForm_ButtonRecScreenStop_PaintY, MainForm_ButtonRecScreenStop_PaintX + 9, MainForm_ButtonRecScreenStop_PaintY)
+                e.Graphics.DrawLine(UnderlinePen, MainForm_ButtonRecScreenStop_PaintX, MainForm_ButtonRecScreenStop_PaintY, MainForm_ButtonRecScreenStop_PaintX + 9, MainForm_ButtonRecScreenStop_PaintY)
             End If
-            pen00.Dispose()
+            UnderlinePen.Dispose()
         End If
     End Sub
     Private Sub ButtonRecVideo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonRecTVCam.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen00 As New Pen(Color.Black, 1)
+            Dim UnderlinePen As New Pen(Color.Black, 1)
             If ButtonRecTVCam.Text = MainForm_ButtonRecTVCamStart_Text_Str Then
-                e.Graphics.DrawLine(pen00, MainForm_ButtonRecTVCamStart_PaintX, MainForm_ButtonRecTVCamStart_PaintY, MainForm_ButtonRecTVCamStart_PaintX + 9, MainForm_ButtonRecTVCamStart_PaintY)
+                e.Graphics.DrawLine(UnderlinePen, MainForm_ButtonRecTVCamStart_PaintX, MainForm_ButtonRecTVCamStart_PaintY, MainForm_ButtonRecTVCamStart_PaintX + 9, MainForm_ButtonRecTVCamStart_PaintY)
             Else
-                e.Graphics.DrawLine(pen00, MainForm_ButtonRecTVCamStop_PaintX, MainForm_ButtonRecTVCamStop_PaintY, MainForm_ButtonRecTVCamStop_PaintX + 9, MainForm_ButtonRecTVCamStop_PaintY)
+                e.Graphics.DrawLine(UnderlinePen, MainForm_ButtonRecTVCamStop_PaintX, MainForm_ButtonRecTVCamStop_PaintY, MainForm_ButtonRecTVCamStop_PaintX + 9, MainForm_ButtonRecTVCamStop_PaintY)
             End If
-            pen00.Dispose()
+            UnderlinePen.Dispose()
         End If
     End Sub
     Private Sub ButtonRecVoice_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonRecVoice.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen00 As New Pen(Color.Black, 1)
+            Dim UnderlinePen As New Pen(Color.Black, 1)
             If ButtonRecVoice.Text = MainForm_ButtonRecVoiceStart_Text_Str Then
-                e.Graphics.DrawLine(pen00, MainForm_ButtonRecAudioStart_PaintX, MainForm_ButtonRecAudioStart_PaintY, MainForm_ButtonRecAudioStart_PaintX + 9, MainForm_ButtonRecAudioStart_PaintY)
+                e.Graphics.DrawLine(UnderlinePen, MainForm_ButtonRecAudioStart_PaintX, MainForm_ButtonRecAudioStart_PaintY, MainForm_ButtonRecAudioStart_PaintX + 9, MainForm_ButtonRecAudioStart_PaintY)
             Else
-                e.Graphics.DrawLine(pen00, MainForm_ButtonRecAudioStop_PaintX, MainForm_ButtonRecAudioStop_PaintY, MainForm_ButtonRecAudioStop_PaintX + 9, MainForm_ButtonRecAudioStop_PaintY)
+                e.Graphics.DrawLine(UnderlinePen, MainForm_ButtonRecAudioStop_PaintX, MainForm_ButtonRecAudioStop_PaintY, MainForm_ButtonRecAudioStop_PaintX + 9, MainForm_ButtonRecAudioStop_PaintY)
             End If
-            pen00.Dispose()
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -64,11 +64,11 @@ Public Class OpenURLForm
     Private Sub ButtonOK_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOK.Paint
 
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
+            Dim UnderlinePen As New Pen(Color.Black, 1)
             ' This draws a 9-pixel access-key underline at the stored position, only when the flag
             ' is set.
-            e.Graphics.DrawLine(pen1, OpenURLForm_ButtonOK_PaintX, OpenURLForm_ButtonOK_PaintY, OpenURLForm_ButtonOK_PaintX + 9, OpenURLForm_ButtonOK_PaintY)
-            pen1.Dispose()
+            e.Graphics.DrawLine(UnderlinePen, OpenURLForm_ButtonOK_PaintX, OpenURLForm_ButtonOK_PaintY, OpenURLForm_ButtonOK_PaintX + 9, OpenURLForm_ButtonOK_PaintY)
+            UnderlinePen.Dispose()
         End If
 
     End Sub
@@ -76,9 +76,9 @@ Public Class OpenURLForm
     Private Sub ButtonCancel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonCancel.Paint
 
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pen1, OpenURLForm_ButtonCancel_PaintX, OpenURLForm_ButtonCancel_PaintY, OpenURLForm_ButtonCancel_PaintX + 9, OpenURLForm_ButtonCancel_PaintY)
-            pen1.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, OpenURLForm_ButtonCancel_PaintX, OpenURLForm_ButtonCancel_PaintY, OpenURLForm_ButtonCancel_PaintX + 9, OpenURLForm_ButtonCancel_PaintY)
+            UnderlinePen.Dispose()
         End If
 
     End Sub
@@ -86,9 +86,9 @@ Public Class OpenURLForm
     Private Sub ButtonBrowse_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonBrowse.Paint
 
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pen1, OpenURLForm_ButtonBrowse_PaintX, OpenURLForm_ButtonBrowse_PaintY, OpenURLForm_ButtonBrowse_PaintX + 9, OpenURLForm_ButtonBrowse_PaintY)
-            pen1.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, OpenURLForm_ButtonBrowse_PaintX, OpenURLForm_ButtonBrowse_PaintY, OpenURLForm_ButtonBrowse_PaintX + 9, OpenURLForm_ButtonBrowse_PaintY)
+            UnderlinePen.Dispose()
         End If
 
     End Sub

@@ -62,16 +62,16 @@ Public Class RecScreenOverlayForm
     Private Sub ButtonStart_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonStart.Paint
         ' Draws a 9 px red underline at configured coordinates, only when the flag is set.
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim b As Pen = New Pen(Color.Red, 1)
-            e.Graphics.DrawLine(b, RecScreenOverlayForm_ButtonStart_PaintX, RecScreenOverlayForm_ButtonStart_PaintY, RecScreenOverlayForm_ButtonStart_PaintX + 9, RecScreenOverlayForm_ButtonStart_PaintY)
-            b.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Color.Red, 1)
+            e.Graphics.DrawLine(UnderlinePen, RecScreenOverlayForm_ButtonStart_PaintX, RecScreenOverlayForm_ButtonStart_PaintY, RecScreenOverlayForm_ButtonStart_PaintX + 9, RecScreenOverlayForm_ButtonStart_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
     Private Sub ButtonCancel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonCancel.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim b As Pen = New Pen(Color.Red, 1)
-            e.Graphics.DrawLine(b, RecScreenOverlayForm_ButtonClose_PaintX, RecScreenOverlayForm_ButtonClose_PaintY, RecScreenOverlayForm_ButtonClose_PaintX + 9, RecScreenOverlayForm_ButtonClose_PaintY)
-            b.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Color.Red, 1)
+            e.Graphics.DrawLine(UnderlinePen, RecScreenOverlayForm_ButtonClose_PaintX, RecScreenOverlayForm_ButtonClose_PaintY, RecScreenOverlayForm_ButtonClose_PaintX + 9, RecScreenOverlayForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
     ''' <summary>

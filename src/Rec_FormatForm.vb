@@ -405,23 +405,23 @@ L0:
     Private Sub ButtonOK_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOK.Paint
         ' Draws the access-key underline by hand as a line from PaintX to PaintX + 9 at PaintY.
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(myPen, Rec_FormatForm_ButtonOK_PaintX, Rec_FormatForm_ButtonOK_PaintY, Rec_FormatForm_ButtonOK_PaintX + 9, Rec_FormatForm_ButtonOK_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, Rec_FormatForm_ButtonOK_PaintX, Rec_FormatForm_ButtonOK_PaintY, Rec_FormatForm_ButtonOK_PaintX + 9, Rec_FormatForm_ButtonOK_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(myPen, Rec_FormatForm_ButtonClose_PaintX, Rec_FormatForm_ButtonClose_PaintY, Rec_FormatForm_ButtonClose_PaintX + 9, Rec_FormatForm_ButtonClose_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, Rec_FormatForm_ButtonClose_PaintX, Rec_FormatForm_ButtonClose_PaintY, Rec_FormatForm_ButtonClose_PaintX + 9, Rec_FormatForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
     Private Sub ButtonApply_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(myPen, Rec_FormatForm_ButtonApply_PaintX, Rec_FormatForm_ButtonApply_PaintY, Rec_FormatForm_ButtonApply_PaintX + 9, Rec_FormatForm_ButtonApply_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As Pen = New Pen(Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, Rec_FormatForm_ButtonApply_PaintX, Rec_FormatForm_ButtonApply_PaintY, Rec_FormatForm_ButtonApply_PaintX + 9, Rec_FormatForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -63,28 +63,28 @@ Public Class RecordTimeLengthForm
         ' When the flag is set, a 9 pixel line is drawn at the configured position to underline
         ' the access key.
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim _myPen As Pen
-            _myPen = New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(_myPen, RecordTimeLengthForm_ButtonSave_PaintX, RecordTimeLengthForm_ButtonSave_PaintY, RecordTimeLengthForm_ButtonSave_PaintX + 9, RecordTimeLengthForm_ButtonSave_PaintY)
-            _myPen.Dispose()
+            Dim UnderlinePen As Pen
+            UnderlinePen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, RecordTimeLengthForm_ButtonSave_PaintX, RecordTimeLengthForm_ButtonSave_PaintY, RecordTimeLengthForm_ButtonSave_PaintX + 9, RecordTimeLengthForm_ButtonSave_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim _myPen As Pen
-            _myPen = New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(_myPen, RecordTimeLengthForm_ButtonClose_PaintX, RecordTimeLengthForm_ButtonClose_PaintY, RecordTimeLengthForm_ButtonClose_PaintX + 9, RecordTimeLengthForm_ButtonClose_PaintY)
-            _myPen.Dispose()
+            Dim UnderlinePen As Pen
+            UnderlinePen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, RecordTimeLengthForm_ButtonClose_PaintX, RecordTimeLengthForm_ButtonClose_PaintY, RecordTimeLengthForm_ButtonClose_PaintX + 9, RecordTimeLengthForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonApply_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim _myPen As Pen
-            _myPen = New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(_myPen, RecordTimeLengthForm_ButtonApply_PaintX, RecordTimeLengthForm_ButtonApply_PaintY, RecordTimeLengthForm_ButtonApply_PaintX + 9, RecordTimeLengthForm_ButtonApply_PaintY)
-            _myPen.Dispose()
+            Dim UnderlinePen As Pen
+            UnderlinePen = New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, RecordTimeLengthForm_ButtonApply_PaintX, RecordTimeLengthForm_ButtonApply_PaintY, RecordTimeLengthForm_ButtonApply_PaintX + 9, RecordTimeLengthForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

@@ -65,25 +65,25 @@ ErrHand:
 
     Private Sub ButtonOK_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOK.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pen1, RenameRecFileForm_ButtonOK_PaintX, RenameRecFileForm_ButtonOK_PaintY, RenameRecFileForm_ButtonOK_PaintX + 9, RenameRecFileForm_ButtonOK_PaintY)
-            pen1.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, RenameRecFileForm_ButtonOK_PaintX, RenameRecFileForm_ButtonOK_PaintY, RenameRecFileForm_ButtonOK_PaintX + 9, RenameRecFileForm_ButtonOK_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pen1, RenameRecFileForm_ButtonClose_PaintX, RenameRecFileForm_ButtonClose_PaintY, RenameRecFileForm_ButtonClose_PaintX + 9, RenameRecFileForm_ButtonClose_PaintY)
-            pen1.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, RenameRecFileForm_ButtonClose_PaintX, RenameRecFileForm_ButtonClose_PaintY, RenameRecFileForm_ButtonClose_PaintX + 9, RenameRecFileForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonApply_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
-            Dim pen1 As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pen1, RenameRecFileForm_ButtonApply_PaintX, RenameRecFileForm_ButtonApply_PaintY, RenameRecFileForm_ButtonApply_PaintX + 9, RenameRecFileForm_ButtonApply_PaintY)
-            pen1.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, RenameRecFileForm_ButtonApply_PaintX, RenameRecFileForm_ButtonApply_PaintY, RenameRecFileForm_ButtonApply_PaintX + 9, RenameRecFileForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

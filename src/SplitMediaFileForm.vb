@@ -289,25 +289,25 @@ L0:
 
     Private Sub ButtonSplit_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonSplit.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(myPen, SplitMediaFileForm_ButtonSplit_PaintX, SplitMediaFileForm_ButtonSplit_PaintY, SplitMediaFileForm_ButtonSplit_PaintX + 9, SplitMediaFileForm_ButtonSplit_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, SplitMediaFileForm_ButtonSplit_PaintX, SplitMediaFileForm_ButtonSplit_PaintY, SplitMediaFileForm_ButtonSplit_PaintX + 9, SplitMediaFileForm_ButtonSplit_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonStop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonStop.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(myPen, SplitMediaFileForm_ButtonStop_PaintX, SplitMediaFileForm_ButtonStop_PaintY, SplitMediaFileForm_ButtonStop_PaintX + 9, SplitMediaFileForm_ButtonStop_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, SplitMediaFileForm_ButtonStop_PaintX, SplitMediaFileForm_ButtonStop_PaintY, SplitMediaFileForm_ButtonStop_PaintX + 9, SplitMediaFileForm_ButtonStop_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 
     Private Sub ButtonClose_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean = True Then
-            Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
-            e.Graphics.DrawLine(myPen, SplitMediaFileForm_ButtonClose_PaintX, SplitMediaFileForm_ButtonClose_PaintY, SplitMediaFileForm_ButtonClose_PaintX + 9, SplitMediaFileForm_ButtonClose_PaintY)
-            myPen.Dispose()
+            Dim UnderlinePen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, SplitMediaFileForm_ButtonClose_PaintX, SplitMediaFileForm_ButtonClose_PaintY, SplitMediaFileForm_ButtonClose_PaintX + 9, SplitMediaFileForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
         End If
     End Sub
 

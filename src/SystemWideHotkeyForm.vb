@@ -375,11 +375,11 @@ End Sub
 
         If istoDrawaccessKeyUnderline_Boolean = True Then
 
-            Dim pnUnder As New Pen(Color.Black, 1)
+            Dim UnderlinePen As New Pen(Color.Black, 1)
             ' This draws a 9-pixel line under the access key; for example, PaintX 10 gives a line
             ' from x 10 to 19 at PaintY.
-            e.Graphics.DrawLine(pnUnder, SystemWideHotkeyForm_ButtonSave_PaintX, SystemWideHotkeyForm_ButtonSave_PaintY, SystemWideHotkeyForm_ButtonSave_PaintX + 9, SystemWideHotkeyForm_ButtonSave_PaintY)
-            pnUnder.Dispose()
+            e.Graphics.DrawLine(UnderlinePen, SystemWideHotkeyForm_ButtonSave_PaintX, SystemWideHotkeyForm_ButtonSave_PaintY, SystemWideHotkeyForm_ButtonSave_PaintX + 9, SystemWideHotkeyForm_ButtonSave_PaintY)
+            UnderlinePen.Dispose()
 
         End If
 
@@ -391,9 +391,9 @@ End Sub
 
         If istoDrawaccessKeyUnderline_Boolean = True Then
 
-            Dim pnUnder As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pnUnder, SystemWideHotkeyForm_ButtonClose_PaintX, SystemWideHotkeyForm_ButtonClose_PaintY, SystemWideHotkeyForm_ButtonClose_PaintX + 9, SystemWideHotkeyForm_ButtonClose_PaintY)
-            pnUnder.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, SystemWideHotkeyForm_ButtonClose_PaintX, SystemWideHotkeyForm_ButtonClose_PaintY, SystemWideHotkeyForm_ButtonClose_PaintX + 9, SystemWideHotkeyForm_ButtonClose_PaintY)
+            UnderlinePen.Dispose()
 
         End If
 
@@ -405,9 +405,9 @@ End Sub
 
         If istoDrawaccessKeyUnderline_Boolean = True Then
 
-            Dim pnUnder As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(pnUnder, SystemWideHotkeyForm_ButtonApply_PaintX, SystemWideHotkeyForm_ButtonApply_PaintY, SystemWideHotkeyForm_ButtonApply_PaintX + 9, SystemWideHotkeyForm_ButtonApply_PaintY)
-            pnUnder.Dispose()
+            Dim UnderlinePen As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(UnderlinePen, SystemWideHotkeyForm_ButtonApply_PaintX, SystemWideHotkeyForm_ButtonApply_PaintY, SystemWideHotkeyForm_ButtonApply_PaintX + 9, SystemWideHotkeyForm_ButtonApply_PaintY)
+            UnderlinePen.Dispose()
 
         End If
 
