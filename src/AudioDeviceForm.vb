@@ -39,8 +39,8 @@ Public Class AudioDeviceForm
 
         Dim PiCol As WMEncoderLib.IWMEncSourcePluginInfoManager
 
-        PiCol = CType(WMEncoder_Item, WMEncoderLib.IWMEncoder2).SourcePluginInfoManager
-        Pid_Srcm_DevCtlm = CType(WMEncoder_Item, WMEncoderLib.IWMEncoder2).DeviceControlPluginInfoManager
+        PiCol = WMEncoder_Item.SourcePluginInfoManager
+        Pid_Srcm_DevCtlm = WMEncoder_Item.DeviceControlPluginInfoManager
 
         For i = 0 To PiCol.Count - 1
 
@@ -112,19 +112,19 @@ Public Class AudioDeviceForm
         InputDevice.AudioDevice_String = "DEVICE://" + Me.ComboBoxOK.Text
 
         'if Encoder is running. restart encoder. Releases input device.
-        If CType(AC_Encoder, WMEncoderLib.IWMEncoder2).RunState = WMEncoderLib.WMENC_ENCODER_STATE.WMENC_ENCODER_RUNNING Then
+        If AC_Encoder.RunState = WMEncoderLib.WMENC_ENCODER_STATE.WMENC_ENCODER_RUNNING Then
             ' Stop must come before the rebuild so the old input device is released, and the
             ' preview can only restart after Start.
-            CType(AC_Encoder, WMEncoderLib.IWMEncoder2).Stop()
+            AC_Encoder.Stop()
 
             'rebuild encoder object. input changes
-            ini_AC_Encoder_Boolean(CUShort(AC_Index_Integer))
+            ini_AC_Encoder_Boolean(AC_Index_Integer)
 
-            CType(AC_Encoder, WMEncoderLib.IWMEncoder2).Start()
+            AC_Encoder.Start()
 
             'reStart Preview
-            CType(PreView, WMPREVIEWLib.IWMEncDataViewVB).SetViewProperties(PreviewStream_Integer, MainForm.PictureBoxCam.Handle.ToInt32)
-            CType(PreView, WMPREVIEWLib.IWMEncDataViewVB).StartView(PreviewStream_Integer)
+            PreView.SetViewProperties(PreviewStream_Integer, MainForm.PictureBoxCam.Handle.ToInt32)
+            PreView.StartView(PreviewStream_Integer)
             MainForm.ButtonTextAndTip("Cam", 0)
         Else
 
@@ -150,7 +150,7 @@ line_0:
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim UnderlinePen As New Pen(Color.Black, 1)
             ' Draws a 9-pixel access-key underline at the stored position.
-            e.Graphics.DrawLine(UnderlinePen, CInt(AudioDeviceForm_ButtonOK_PaintX), CInt(AudioDeviceForm_ButtonOK_PaintY), AudioDeviceForm_ButtonOK_PaintX + 9, CInt(AudioDeviceForm_ButtonOK_PaintY))
+            e.Graphics.DrawLine(UnderlinePen, AudioDeviceForm_ButtonOK_PaintX, AudioDeviceForm_ButtonOK_PaintY, AudioDeviceForm_ButtonOK_PaintX + 9, AudioDeviceForm_ButtonOK_PaintY)
             UnderlinePen.Dispose()
         End If
     End Sub
@@ -158,7 +158,7 @@ line_0:
     Private Sub ButtonClose_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonClose.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim UnderlinePen As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(UnderlinePen, CInt(AudioDeviceForm_ButtonClose_PaintX), CInt(AudioDeviceForm_ButtonClose_PaintY), AudioDeviceForm_ButtonClose_PaintX + 9, CInt(AudioDeviceForm_ButtonClose_PaintY))
+            e.Graphics.DrawLine(UnderlinePen, AudioDeviceForm_ButtonClose_PaintX, AudioDeviceForm_ButtonClose_PaintY, AudioDeviceForm_ButtonClose_PaintX + 9, AudioDeviceForm_ButtonClose_PaintY)
             UnderlinePen.Dispose()
         End If
     End Sub
@@ -166,7 +166,7 @@ line_0:
     Private Sub ButtonApply_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonApply.Paint
         If istoDrawaccessKeyUnderline_Boolean Then
             Dim UnderlinePen As New Pen(Color.Black, 1)
-            e.Graphics.DrawLine(UnderlinePen, CInt(AudioDeviceForm_ButtonApply_PaintX), CInt(AudioDeviceForm_ButtonApply_PaintY), AudioDeviceForm_ButtonApply_PaintX + 9, CInt(AudioDeviceForm_ButtonApply_PaintY))
+            e.Graphics.DrawLine(UnderlinePen, AudioDeviceForm_ButtonApply_PaintX, AudioDeviceForm_ButtonApply_PaintY, AudioDeviceForm_ButtonApply_PaintX + 9, AudioDeviceForm_ButtonApply_PaintY)
             UnderlinePen.Dispose()
         End If
     End Sub

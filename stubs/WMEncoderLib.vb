@@ -31,17 +31,7 @@ Namespace WMEncoderLib
     Public Class WMEncProfileManager
     End Class
 
-    Public Interface IWMEncoder2
-        ReadOnly Property SourcePluginInfoManager As IWMEncSourcePluginInfoManager
-        ReadOnly Property DeviceControlPluginInfoManager As IWMEncDeviceControlPluginInfoManager
-        ReadOnly Property RunState As WMENC_ENCODER_STATE
-        Sub Start()
-        Sub [Stop]()
-    End Interface
-
     Public Class WMEncoder
-        Implements IWMEncoder2
-
         ' The error number the program maps to "camera not found".
         Friend Const DeviceNotFound As Integer = -1072889742
         Friend Shared ReadOnly AudioDevices() As String = {"Default_Audio_Device", "Line_In"}
@@ -57,19 +47,19 @@ Namespace WMEncoderLib
         Private _kind As String
         Private _size As Size
 
-        Public ReadOnly Property RunState As WMENC_ENCODER_STATE Implements IWMEncoder2.RunState
+        Public ReadOnly Property RunState As WMENC_ENCODER_STATE
             Get
                 Return _state
             End Get
         End Property
 
-        Public ReadOnly Property SourcePluginInfoManager As IWMEncSourcePluginInfoManager Implements IWMEncoder2.SourcePluginInfoManager
+        Public ReadOnly Property SourcePluginInfoManager As IWMEncSourcePluginInfoManager
             Get
                 Return New IWMEncSourcePluginInfoManager
             End Get
         End Property
 
-        Public ReadOnly Property DeviceControlPluginInfoManager As IWMEncDeviceControlPluginInfoManager Implements IWMEncoder2.DeviceControlPluginInfoManager
+        Public ReadOnly Property DeviceControlPluginInfoManager As IWMEncDeviceControlPluginInfoManager
             Get
                 Return New IWMEncDeviceControlPluginInfoManager
             End Get
@@ -78,7 +68,7 @@ Namespace WMEncoderLib
         Public Sub PrepareToEncode(ByVal prepare As Boolean)
         End Sub
 
-        Public Sub Start() Implements IWMEncoder2.Start
+        Public Sub Start()
             If _state = WMENC_ENCODER_STATE.WMENC_ENCODER_RUNNING Then Exit Sub
             If SourceGroupCollection.Groups.Count = 0 Then Throw New COMException("No source group.")
             _group = SourceGroupCollection.Groups(0)
@@ -103,7 +93,7 @@ Namespace WMEncoderLib
             _timer.Start()
         End Sub
 
-        Public Sub [Stop]() Implements IWMEncoder2.Stop
+        Public Sub [Stop]()
             If _timer IsNot Nothing Then _timer.Dispose()
             _timer = Nothing
             If _output IsNot Nothing Then _output.Close()

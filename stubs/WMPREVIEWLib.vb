@@ -2,21 +2,15 @@
 ' shows each new picture of the video source in the window it is bound to.
 Namespace WMPREVIEWLib
 
-    Public Interface IWMEncDataViewVB
-        Sub SetViewProperties(ByVal stream As Integer, ByVal hwnd As Integer)
-        Sub StartView(ByVal stream As Integer)
-    End Interface
-
     Public Class WMEncDataView
-        Implements IWMEncDataViewVB
         Private _window As Control
         Private _started As Boolean
 
-        Public Sub SetViewProperties(ByVal stream As Integer, ByVal hwnd As Integer) Implements IWMEncDataViewVB.SetViewProperties
+        Public Sub SetViewProperties(ByVal stream As Integer, ByVal hwnd As Integer)
             _window = Control.FromHandle(New IntPtr(hwnd))
         End Sub
 
-        Public Sub StartView(ByVal stream As Integer) Implements IWMEncDataViewVB.StartView
+        Public Sub StartView(ByVal stream As Integer)
             _started = True
         End Sub
 
