@@ -32,27 +32,27 @@ Public Class AudioDeviceForm
         ' or empty without any message.
         On Error Resume Next
         ComboBoxOK.Items.Clear()
-        Dim WMEncoder_Item As New WMEncoderLib.WMEncoder ' /*WMEncoder Object*/
-        Dim Pid_Srcm_DevCtlm As WMEncoderLib.IWMEncDeviceControlPluginInfoManager
+        Dim WMEnc As New WMEncoderLib.WMEncoder
+        Dim DeviceControlPlugins As WMEncoderLib.IWMEncDeviceControlPluginInfoManager
         Dim i, j As Integer
-        Dim PiCur As WMEncoderLib.IWMEncPluginInfo
+        Dim WMEncPlugin As WMEncoderLib.IWMEncPluginInfo
 
-        Dim PiCol As WMEncoderLib.IWMEncSourcePluginInfoManager
+        Dim DevicePlugins As WMEncoderLib.IWMEncSourcePluginInfoManager
 
-        PiCol = WMEncoder_Item.SourcePluginInfoManager
-        Pid_Srcm_DevCtlm = WMEncoder_Item.DeviceControlPluginInfoManager
+        DevicePlugins = WMEnc.SourcePluginInfoManager
+        DeviceControlPlugins = WMEnc.DeviceControlPluginInfoManager
 
-        For i = 0 To PiCol.Count - 1
+        For i = 0 To DevicePlugins.Count - 1
 
-            PiCur = PiCol.Item(i)
-            If PiCur.SchemeType = "DEVICE" And PiCur.Resources = True Then
+            WMEncPlugin = DevicePlugins.Item(i)
+            If WMEncPlugin.SchemeType = "DEVICE" And WMEncPlugin.Resources = True Then
 
 
-                For j = 0 To PiCur.Count - 1
+                For j = 0 To WMEncPlugin.Count - 1
                     ' The audio test is on the plugin, not on each resource, so a plugin's
                     ' resources are added all together or not at all.
-                    If PiCur.MediaType = WMEncoderLib.WMENC_SOURCE_TYPE.WMENC_AUDIO Then
-                        ComboBoxOK.Items.Add(PiCur.Item(j))
+                    If WMEncPlugin.MediaType = WMEncoderLib.WMENC_SOURCE_TYPE.WMENC_AUDIO Then
+                        ComboBoxOK.Items.Add(WMEncPlugin.Item(j))
                     End If
                 Next
 

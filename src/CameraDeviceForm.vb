@@ -5,10 +5,10 @@ Public Class CameraDeviceForm
         Dim WMEnc As New WMEncoderLib.WMEncoder
         Dim WMEncPlugin As WMEncoderLib.IWMEncPluginInfo
         Dim DevicePlugins As WMEncoderLib.IWMEncSourcePluginInfoManager
-        Dim InputDevice As WMEncoderLib.IWMEncDeviceControlPluginInfoManager
+        Dim DeviceControlPlugins As WMEncoderLib.IWMEncDeviceControlPluginInfoManager
         Dim I, J As Integer
         DevicePlugins = WMEnc.SourcePluginInfoManager
-        InputDevice = WMEnc.DeviceControlPluginInfoManager
+        DeviceControlPlugins = WMEnc.DeviceControlPluginInfoManager
         For I = 0 To DevicePlugins.Count - 1
             WMEncPlugin = DevicePlugins.Item(I)
             ' Only device-scheme plugins that report resources are offered.
@@ -26,8 +26,8 @@ Public Class CameraDeviceForm
                 Next
             End If
         Next
-        If WMEncoderModule.InputDevice.CameraDevice_String.Substring(0, 9) = "DEVICE://" Then
-            ComboBoxOK.Text = WMEncoderModule.InputDevice.CameraDevice_String.Substring(9)
+        If InputDevice.CameraDevice_String.Substring(0, 9) = "DEVICE://" Then
+            ComboBoxOK.Text = InputDevice.CameraDevice_String.Substring(9)
         End If
         ' With no video device to choose from, the dialog closes during Load.
         If ComboBoxOK.Items.Count < 1 Then
