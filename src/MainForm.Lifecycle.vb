@@ -10,7 +10,7 @@ Partial Public Class MainForm
         If m.Msg = WM_SYSCOMMAND AndAlso m.WParam = SC_DragMove AndAlso ModuleFirst.CanMoveable_Boolean = False Then
             Exit Sub
         End If
-        If m.Msg = WM_MOVE Then MinitorWindowPisition()
+        If m.Msg = WM_MOVE Then MonitorWindowPosition()
 
         If m.Msg = ModuleFirst.WM_HOTKEY Then
 

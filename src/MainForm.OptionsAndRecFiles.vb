@@ -256,16 +256,16 @@ Err_Proc:
             MessageBox.Show(ModuleLanguage.MainForm_Msg_m_RecFileList_Delete_Click_Str, MyApp.Msg_BoxTitle_String)
             Exit Sub
         End If
-        Dim IK As Integer
+        Dim SelectedIndex_Integer As Integer
         ' The index is taken before the list refreshes, so the same position can be reselected
         ' afterwards, or the new last item if the deleted file was last.
-        IK = FileListBoxRecFileList.SelectedIndex
+        SelectedIndex_Integer = FileListBoxRecFileList.SelectedIndex
         If MessageBox.Show(ModuleLanguage.MainForm_Msg_m_ListBoxChannels_Delete_Click_01_Str & " " & FileListBoxRecFileList.FileName & " " & ModuleLanguage.MainForm_Msg_m_ListBoxChannels_Delete_Click_02_Str & Space(100), MyApp.Msg_BoxTitle_String, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             File.Delete(MainFormSet.RecFilePath_String + "\" + FileListBoxRecFileList.FileName)
             FileListBoxRecFileList.Refresh()
             If FileListBoxRecFileList.Items.Count > 0 Then
-                If IK < FileListBoxRecFileList.Items.Count Then
-                    FileListBoxRecFileList.SelectedIndex = IK
+                If SelectedIndex_Integer < FileListBoxRecFileList.Items.Count Then
+                    FileListBoxRecFileList.SelectedIndex = SelectedIndex_Integer
                 Else
                     FileListBoxRecFileList.SelectedIndex = FileListBoxRecFileList.Items.Count - 1
                 End If

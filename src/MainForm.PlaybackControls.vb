@@ -1,16 +1,16 @@
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub MinitorWindowPisition()
+    Private Sub MonitorWindowPosition()
         ' Any failing assignment is skipped and the rest of the layout still runs.
         On Error Resume Next
         ' The window's horizontal centre, compared with the middle of the primary screen, decides
         ' the layout. On the left half, the channel list and recorded-file list sit at the left
         ' edge with the player to their right; on the right half everything is mirrored. Only the
         ' primary screen's width is used.
-        Dim NumTmp_D As Double = Me.Left + CInt(Me.Width / 2)
-        Dim T_Ract As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.Bounds
-        If NumTmp_D < T_Ract.Width / 2 Then
+        Dim FormCenter_Double As Double = Me.Left + CInt(Me.Width / 2)
+        Dim ScreenBounds_Rectangle As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.Bounds
+        If FormCenter_Double < ScreenBounds_Rectangle.Width / 2 Then
             PanelChannel.Left = 0
             PanelRecFile.Left = PanelChannel.Width
             AxWindowsMediaPlayer1.Left = PanelChannel.Width + PanelRecFile.Width

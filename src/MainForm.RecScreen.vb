@@ -79,55 +79,55 @@ Partial Public Class MainForm
 
 
         '设置录制区域的外边框
-        Dim CroppingTopMargin1_Integer As Integer
-        Dim CroppingBottomMargin1_Integer As Integer
-        Dim CroppingLeftMargin1_Integer As Integer
-        Dim CroppingRightMargin1_Integer As Integer
-        CroppingTopMargin1_Integer = RecScreenOverlayFormTop + RecScreenOverlayFormTopMargin_Integer
+        Dim CroppingTopMargin_Integer As Integer
+        Dim CroppingBottomMargin_Integer As Integer
+        Dim CroppingLeftMargin_Integer As Integer
+        Dim CroppingRightMargin_Integer As Integer
+        CroppingTopMargin_Integer = RecScreenOverlayFormTop + RecScreenOverlayFormTopMargin_Integer
         ' The bottom and right margins are the distance from the area's far edge to the primary
         ' screen's edge, plus the overlay margin. For example, screen height 1080, top 100 and
         ' height 600 give 380 plus the margin.
-        CroppingBottomMargin1_Integer = Screen.PrimaryScreen.Bounds.Height - RecScreenOverlayFormTop - RecScreenOverlayFormHeight + RecScreenOverlayFormBottomMargin_Integer
-        CroppingLeftMargin1_Integer = RecScreenOverlayFormLeft + RecScreenOverlayFormLeftMargin_Integer
-        CroppingRightMargin1_Integer = Screen.PrimaryScreen.Bounds.Width - RecScreenOverlayFormLeft - RecScreenOverlayFormWidth + RecScreenOverlayFormRightMargin_Integer
+        CroppingBottomMargin_Integer = Screen.PrimaryScreen.Bounds.Height - RecScreenOverlayFormTop - RecScreenOverlayFormHeight + RecScreenOverlayFormBottomMargin_Integer
+        CroppingLeftMargin_Integer = RecScreenOverlayFormLeft + RecScreenOverlayFormLeftMargin_Integer
+        CroppingRightMargin_Integer = Screen.PrimaryScreen.Bounds.Width - RecScreenOverlayFormLeft - RecScreenOverlayFormWidth + RecScreenOverlayFormRightMargin_Integer
 
         ' The margins go negative when the area extends past the screen, so they are clamped to
         ' zero.
-        If CroppingTopMargin1_Integer < 0 Then CroppingTopMargin1_Integer = 0
-        If CroppingBottomMargin1_Integer < 0 Then CroppingBottomMargin1_Integer = 0
-        If CroppingLeftMargin1_Integer < 0 Then CroppingLeftMargin1_Integer = 0
-        If CroppingRightMargin1_Integer <= 0 Then CroppingRightMargin1_Integer = 0
+        If CroppingTopMargin_Integer < 0 Then CroppingTopMargin_Integer = 0
+        If CroppingBottomMargin_Integer < 0 Then CroppingBottomMargin_Integer = 0
+        If CroppingLeftMargin_Integer < 0 Then CroppingLeftMargin_Integer = 0
+        If CroppingRightMargin_Integer <= 0 Then CroppingRightMargin_Integer = 0
 
         ' Each odd margin is lowered by one to make it even, which widens the captured area by at
         ' most one pixel on that side. For example, 381 becomes 380.
-        If (CroppingBottomMargin1_Integer Mod 2) <> 0 Then CroppingBottomMargin1_Integer = CroppingBottomMargin1_Integer - 1
-        If (CroppingTopMargin1_Integer Mod 2) <> 0 Then CroppingTopMargin1_Integer = CroppingTopMargin1_Integer - 1
-        If (CroppingLeftMargin1_Integer Mod 2) <> 0 Then CroppingLeftMargin1_Integer = CroppingLeftMargin1_Integer - 1
-        If (CroppingRightMargin1_Integer Mod 2) <> 0 Then CroppingRightMargin1_Integer = CroppingRightMargin1_Integer - 1
+        If (CroppingBottomMargin_Integer Mod 2) <> 0 Then CroppingBottomMargin_Integer = CroppingBottomMargin_Integer - 1
+        If (CroppingTopMargin_Integer Mod 2) <> 0 Then CroppingTopMargin_Integer = CroppingTopMargin_Integer - 1
+        If (CroppingLeftMargin_Integer Mod 2) <> 0 Then CroppingLeftMargin_Integer = CroppingLeftMargin_Integer - 1
+        If (CroppingRightMargin_Integer Mod 2) <> 0 Then CroppingRightMargin_Integer = CroppingRightMargin_Integer - 1
 
-        AS_SrcVid.CroppingTopMargin = CroppingTopMargin1_Integer
-        AS_SrcVid.CroppingBottomMargin = CroppingBottomMargin1_Integer
-        AS_SrcVid.CroppingLeftMargin = CroppingLeftMargin1_Integer
-        AS_SrcVid.CroppingRightMargin = CroppingRightMargin1_Integer
+        AS_SrcVid.CroppingTopMargin = CroppingTopMargin_Integer
+        AS_SrcVid.CroppingBottomMargin = CroppingBottomMargin_Integer
+        AS_SrcVid.CroppingLeftMargin = CroppingLeftMargin_Integer
+        AS_SrcVid.CroppingRightMargin = CroppingRightMargin_Integer
 
         AS_File = AS_Encoder.File
 
         '开始录制
-        Dim CurrentDateTime1_SrcString, CurrentDateTime1_HourString, CurrentDateTime1_MinuteString, CurrentDateTime1_SecondString As String
-        Dim CurrentDateTime1_MonthString, CurrentDateTime1_DayString As String
+        Dim Now_Year, Now_Hour, Now_Minute, Now_Second As String
+        Dim Now_Month, Now_Day As String
 
-        CurrentDateTime1_SrcString = InsertZeroAtStr(Year(Now), 2)
-        CurrentDateTime1_MonthString = InsertZeroAtStr(Month(Now), 2)
-        CurrentDateTime1_DayString = InsertZeroAtStr(Microsoft.VisualBasic.DateAndTime.Day(Now), 2)
-        CurrentDateTime1_HourString = InsertZeroAtStr(Hour(Now), 2)
-        CurrentDateTime1_MinuteString = InsertZeroAtStr(Minute(Now), 2)
-        CurrentDateTime1_SecondString = InsertZeroAtStr(Second(Now), 2)
+        Now_Year = InsertZeroAtStr(Year(Now), 2)
+        Now_Month = InsertZeroAtStr(Month(Now), 2)
+        Now_Day = InsertZeroAtStr(Microsoft.VisualBasic.DateAndTime.Day(Now), 2)
+        Now_Hour = InsertZeroAtStr(Hour(Now), 2)
+        Now_Minute = InsertZeroAtStr(Minute(Now), 2)
+        Now_Second = InsertZeroAtStr(Second(Now), 2)
 
-        Dim FileName3_String As String
+        Dim WMRecFileShortName_String As String
         ' The file name is the year, month, day, hour, minute and second joined in that order, so
         ' two starts within the same second produce the same name.
-        FileName3_String = CurrentDateTime1_SrcString & CurrentDateTime1_MonthString & CurrentDateTime1_DayString & CurrentDateTime1_HourString & CurrentDateTime1_MinuteString & CurrentDateTime1_SecondString & ".wmv"
-        WMRecFileName_String = MainFormSet.RecFilePath_String & "\" & FileName3_String
+        WMRecFileShortName_String = Now_Year & Now_Month & Now_Day & Now_Hour & Now_Minute & Now_Second & ".wmv"
+        WMRecFileName_String = MainFormSet.RecFilePath_String & "\" & WMRecFileShortName_String
 
 
         AS_File.LocalFileName = WMRecFileName_String
@@ -149,10 +149,10 @@ Partial Public Class MainForm
 
         '限制鼠标区域
         If OptionsSet.RestrictMouseAreaOnScreen_Boolean = True Then
-            Dim Para1_String As String
+            Dim MouseScope_String As String
             ' Each coordinate becomes a five-character field, zero-padded on the left, so values
             ' must fit in five characters. For example, 90 becomes "00090" and -10 "-0010".
-            Para1_String = "MouseScope" & Format(Restrict_Left_Integer, "00000;-0000") & Format(Restrict_Top_Integer, "00000;-0000") & Format(Restrict_Left_Plus_Width_Integer, "00000;-0000") & Format(Restrict_Top_Plus_Height_Integer, "00000;-0000")
+            MouseScope_String = "MouseScope" & Format(Restrict_Left_Integer, "00000;-0000") & Format(Restrict_Top_Integer, "00000;-0000") & Format(Restrict_Left_Plus_Width_Integer, "00000;-0000") & Format(Restrict_Top_Plus_Height_Integer, "00000;-0000")
             ' The restriction timer runs whenever the option is on, but the helper process starts
             ' only if its executable is present.
             TimerRestricMouse.Enabled = True
@@ -160,7 +160,7 @@ Partial Public Class MainForm
             If IO.File.Exists(MyApp.MainAppPath_String & "\" & "MouseRestric.exe") = True Then
                 MouseRestric_Process = New Process
                 MouseRestric_Process.StartInfo.FileName = MyApp.MainAppPath_String & "\" & "MouseRestric.exe"
-                MouseRestric_Process.StartInfo.Arguments = Para1_String
+                MouseRestric_Process.StartInfo.Arguments = MouseScope_String
                 StartMouseRestric()
             End If
         End If
@@ -183,14 +183,14 @@ Partial Public Class MainForm
 
         FileListBoxRecFileList.Refresh()
 
-        Dim ListIndex_Index As UInt16
+        Dim ListIndex_UShort As UInt16
 
 
         ' Entries are selected one by one until the new file is reached, which leaves it selected.
         ' If no name matches, the last entry stays selected.
-        For ListIndex_Index = 0 To FileListBoxRecFileList.Items.Count - 1
-            FileListBoxRecFileList.SelectedIndex = ListIndex_Index
-            If FileListBoxRecFileList.FileName = FileName3_String Then
+        For ListIndex_UShort = 0 To FileListBoxRecFileList.Items.Count - 1
+            FileListBoxRecFileList.SelectedIndex = ListIndex_UShort
+            If FileListBoxRecFileList.FileName = WMRecFileShortName_String Then
                 Exit For
             End If
         Next

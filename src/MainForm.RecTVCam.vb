@@ -67,16 +67,16 @@ Partial Public Class MainForm
 
                 If ButtonRecTVCam.Text = MainForm_ButtonRecTVCamStart_Text_Str Then       'Æô¶¯/Í£Ö¹Â¼Ïñ°´Å¥
 
-                    Dim H_Inte As Integer
-                    Dim W_inte As Integer
+                    Dim Height_Integer As Integer
+                    Dim Width_Integer As Integer
                     ' ChangeRecArea later nudges Top and Left, which needs a non-maximised window.
                     ' The size is kept and the window is moved to the screen's top-left corner.
                     If Me.WindowState = FormWindowState.Maximized Then
-                        H_Inte = Me.Height
-                        W_inte = Me.Width
+                        Height_Integer = Me.Height
+                        Width_Integer = Me.Width
                         Me.WindowState = FormWindowState.Normal
-                        Me.Height = H_Inte
-                        Me.Width = W_inte
+                        Me.Height = Height_Integer
+                        Me.Width = Width_Integer
 
                         Me.Top = 0
                         Me.Left = 0

@@ -95,11 +95,11 @@ Public Class ListAndOptionTests
                    Dim form = Ui.MainWindow()
                    Dim middle As Integer = Screen.PrimaryScreen.Bounds.Width \ 2
                    form.Left = middle + 10
-                   Ui.CallPrivate(form, "MinitorWindowPisition")
+                   Ui.CallPrivate(form, "MonitorWindowPosition")
                    Assert.Equal(0, form.AxWindowsMediaPlayer1.Left)
                    Assert.True(form.PanelChannel.Left > form.PanelRecFile.Left)
                    form.Left = middle - form.Width - 10
-                   Ui.CallPrivate(form, "MinitorWindowPisition")
+                   Ui.CallPrivate(form, "MonitorWindowPosition")
                    Assert.Equal(0, form.PanelChannel.Left)
                    Assert.Equal(form.PanelChannel.Width + form.PanelRecFile.Width, form.AxWindowsMediaPlayer1.Left)
                End Sub)
