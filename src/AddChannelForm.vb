@@ -30,7 +30,6 @@ Public Class AddChannelForm
 
     Private Function SaveDefinition() As Boolean
         Dim regKey1 As RegistryKey
-        Dim isDone As Boolean = True
 
         ' Any failure opening, creating or writing the registry key jumps to RefreshError. It
         ' shows the error and returns False, so Save keeps the dialog open and Apply stays
@@ -38,22 +37,19 @@ Public Class AddChannelForm
         On Error GoTo RefreshError
 
         If Trim$(TextBoxChannelName.Text).Length = 0 Then
-            isDone = False
             MessageBox.Show(AddChannelForm_Msg_ButtonSave_Click_01_Str & Space(100), MyApp.Msg_BoxTitle_String)
-            Return isDone
+            Return False
         End If
 
         If Trim$(TextBoxChannelURL.Text).Length = 0 Then
-            isDone = False
             MessageBox.Show(AddChannelForm_Msg_ButtonSave_Click_02_Str & Space(100), MyApp.Msg_BoxTitle_String)
-            Return isDone
+            Return False
         End If
 
         ' Both radio buttons start unchecked, so a type must be picked explicitly.
         If Not RadioButtonRadio.Checked And Not RadioButtonTV.Checked Then
-            isDone = False
             MessageBox.Show(AddChannelForm_Msg_ButtonSave_Click_03_Str, MyApp.Msg_BoxTitle_String)
-            Return isDone
+            Return False
         End If
 
         Dim ChName As String = ""
@@ -82,12 +78,11 @@ Public Class AddChannelForm
         ' the registry write succeeds; a channel already listed keeps its place.
         If Not MainForm.ListBoxChannels.Items.Contains(Trim$(ChName)) Then MainForm.ListBoxChannels.Items.Insert(0, Trim$(ChName))
 
-        Return isDone
+        Return True
 
 RefreshError:
-        isDone = False
         MessageBox.Show(Err.Number & "   " & Err.Description, MyApp.Msg_BoxTitle_String)
-        Return isDone
+        Return False
     End Function
 
     Private Sub AddChannelForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing

@@ -78,7 +78,6 @@ Public Class CameraDeviceForm
         End If
     End Sub
     Private Function SaveDefinition() As Boolean
-        Dim SaveDefinition_Boolean As Boolean = True
         ' Any failure returns False, so OK leaves the dialog open and Apply stays enabled. The
         ' device string may already be changed by then.
         On Error GoTo SaveDefinitionError
@@ -96,7 +95,7 @@ Public Class CameraDeviceForm
         Else
             ini_AC_Encoder_Boolean(AC_Index_Integer)
         End If
-        Return SaveDefinition_Boolean
+        Return True
 SaveDefinitionError:
         Return False
     End Function

@@ -69,21 +69,17 @@ Public Class EditChannelForm
 
     Private Function SaveDefinition() As Boolean
         Dim regkey As RegistryKey
-        Dim bResult As Boolean
-        bResult = True
 
         ' Any failure from here on shows the error and returns False.
         On Error GoTo ErrHand
 
         If Trim(TextBoxChannelName.Text).Length = 0 Then
-            bResult = False
             MessageBox.Show(EditChannelForm_Msg_ButtonSave_Click_01_Str & Space(100), MyApp.Msg_BoxTitle_String)
-            Return bResult
+            Return False
         End If
         If Trim(TextBoxChannelURL.Text).Length = 0 Then
-            bResult = False
             MessageBox.Show(EditChannelForm_Msg_ButtonSave_Click_02_Str & Space(100), MyApp.Msg_BoxTitle_String)
-            Return bResult
+            Return False
         End If
 
         Dim strWork As String
@@ -127,12 +123,11 @@ Public Class EditChannelForm
 
         MainForm.ListBoxChannels.SelectedIndex = toBeEditedChannelIndex_Integer
 
-        Return bResult
+        Return True
 
 ErrHand:
-        bResult = False
         MessageBox.Show(Err.Number & "   " & Err.Description, MyApp.Msg_BoxTitle_String)
-        Return bResult
+        Return False
     End Function
 
     Private Sub ButtonSave_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonSave.Paint

@@ -132,8 +132,7 @@ L0: Me.Close()
 L0: Me.Close()
     End Sub
     Private Function isNeedHotKey() As Boolean
-        Dim Result As Boolean = True
-        Return Result
+        Return True
     End Function
 #End Region
 

@@ -14,27 +14,24 @@ Public Class RecordTimeLengthForm
     End Sub
 
     Private Sub ComboBoxsAddItems()
-        Dim _intIndex As UShort = 0
+        Dim Index_UShort As UShort = 0
         ' These loops set the only values the user can pick: days 0 to 365, hours 0 to 23, and
         ' minutes and seconds 0 to 59.
-        For _intIndex = 0 To 365
-            ComboBoxRecordTimeLengthDay.Items.Add(_intIndex.ToString())
-        Next _intIndex
+        For Index_UShort = 0 To 365
+            ComboBoxRecordTimeLengthDay.Items.Add(Index_UShort.ToString())
+        Next Index_UShort
 
-        _intIndex = 0
-        For _intIndex = 0 To 23
-            ComboBoxRecordTimeLengthHour.Items.Add(_intIndex.ToString())
-        Next _intIndex
+        For Index_UShort = 0 To 23
+            ComboBoxRecordTimeLengthHour.Items.Add(Index_UShort.ToString())
+        Next Index_UShort
 
-        _intIndex = 0
-        For _intIndex = 0 To 59
-            ComboBoxRecordTimeLengthMinute.Items.Add(_intIndex.ToString())
-        Next _intIndex
+        For Index_UShort = 0 To 59
+            ComboBoxRecordTimeLengthMinute.Items.Add(Index_UShort.ToString())
+        Next Index_UShort
 
-        _intIndex = 0
-        For _intIndex = 0 To 59
-            ComboBoxRecordTimeLengthSecond.Items.Add(_intIndex.ToString())
-        Next _intIndex
+        For Index_UShort = 0 To 59
+            ComboBoxRecordTimeLengthSecond.Items.Add(Index_UShort.ToString())
+        Next Index_UShort
 
         ' The saved values are shown by matching the item text, so they must fall inside the
         ' ranges listed above.
@@ -103,7 +100,6 @@ Public Class RecordTimeLengthForm
     End Sub
 
     Private Function SaveDefinition() As Boolean
-        Dim _boolSavedefinition As Boolean = True
         ' Any failure in converting or saving jumps to L0 and returns False. Fields assigned
         ' before the failing line keep their new values.
         On Error GoTo L0
@@ -121,9 +117,9 @@ Public Class RecordTimeLengthForm
         ' The total is computed first, so the save sees both the fields and the total.
         MainForm.SaveRecordTimeLengthSet()
 
-        Return _boolSavedefinition
+        Return True
 L0:
-        Return Not _boolSavedefinition
+        Return False
     End Function
 
     Private Sub ComboBoxRecordTimeLengthDay_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxRecordTimeLengthDay.TextChanged
