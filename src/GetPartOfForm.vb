@@ -84,7 +84,7 @@ Class GetPartOfForm
 
 #End Region
 
-#Region "Controls Lanuage"
+#Region "Controls Language"
     Private Sub Language()
 
         Me.Text = GetPartOfForm_Title_Str
@@ -200,9 +200,9 @@ Class GetPartOfForm
 
         GetPartOfIt = False
 
-        Dim WhiteCharacter_String As String = ""
-        Dim iFileExt_Int As Integer
-        Dim iFileExt_File_String As String = ""
+        Dim FileIndex_String As String = ""
+        Dim FileIndex_Int As Integer
+        Dim OutputFile_String As String = ""
 
         If toStopSplit_Boolean = True Then
             Exit Function
@@ -225,18 +225,18 @@ Class GetPartOfForm
 
         ' Takes the first free suffix from 001 to 999, e.g. "show.wmv" gives "show_001.wmv", or
         ' "show_002.wmv" if _001 exists. If all 999 exist, the _999 name is the one left.
-        For iFileExt_Int = 1 To 999
-            WhiteCharacter_String = "000" & iFileExt_Int
+        For FileIndex_Int = 1 To 999
+            FileIndex_String = "000" & FileIndex_Int
             ' Keeps the last three digits: 7 gives "0007" then "007"; 42 gives "00042" then "042".
-            WhiteCharacter_String = WhiteCharacter_String.Substring(WhiteCharacter_String.Length - 3)
+            FileIndex_String = FileIndex_String.Substring(FileIndex_String.Length - 3)
 
-            iFileExt_File_String = LabelOutputFolderName.Text + MainFileName_String & "_" & WhiteCharacter_String & FileExtName_String
-            If Not Exists(iFileExt_File_String) Then
+            OutputFile_String = LabelOutputFolderName.Text + MainFileName_String & "_" & FileIndex_String & FileExtName_String
+            If Not Exists(OutputFile_String) Then
                 Exit For
             End If
         Next
 
-        GetPartOfBasicEdit.OutputFile = iFileExt_File_String      'the part file
+        GetPartOfBasicEdit.OutputFile = OutputFile_String      'the part file
 
         GetPartOfBasicEdit.Index = True        ''''add Indexing service for .avi file.
         GetPartOfBasicEdit.MarkIn = MarkIn_Decimal
@@ -295,10 +295,10 @@ Class GetPartOfForm
         ProgressBar.Value = GetPartOfBasicEdit.ProgressPercent
 
         Select Case GetPartOfBasicEdit.RunState
-            Case 1        '.STATE_RUNNING
+            Case WMENC_BASICEDIT_STATE.WMENC_BASICEDIT_RUNNING
                 LabelSplitState.Text = AverageSplitForm_LabelSplitState_Running_Text_Str
 
-            Case 2        '.STATE_STOPPED
+            Case WMENC_BASICEDIT_STATE.WMENC_BASICEDIT_STOPPED
                 LabelSplitState.Text = AverageSplitForm_LabelSplitState_Stop_Text_Str
 
         End Select
