@@ -3,9 +3,9 @@ Imports System.IO
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "´°ÌåÔØÈëÊÂ¼þ"
+#Region "窗体载入事件"
 
-    'BackPort ÒÆÇø±äÁ¿
+    'BackPort 移区变量
 
 
     ''' <summary>
@@ -13,7 +13,7 @@ Partial Public Class MainForm
     ''' other visibility combination falls through to the playback branch.
     ''' </summary>
     Private Sub ButtonRecTVCam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRecTVCam.Click
-        '»¹Ã»Ç¶Èë²ÎÊýÄÇÃ´ÏÔÊ¾»¹Ã»ÓÐÇý¶¯³ÌÐò
+        '还没嵌入参数那么显示还没有驱动程序
         If Not AxWindowsMediaPlayer1.Visible And PictureBoxCam.Visible Then
             ' A zero count offers the encoder download instead of recording. Answering No just
             ' leaves the handler with nothing started.
@@ -25,12 +25,12 @@ Partial Public Class MainForm
             Else
                 ' The button caption is the only start/stop state here, so it must match the start
                 ' caption exactly for a click to start recording.
-                If ButtonRecTVCam.Text = MainForm_ButtonRecTVCamStart_Text_Str Then       'Æô¶¯/Í£Ö¹Â¼Ïñ°´Å¥
-                    '¿ªÊ¼Â¼Ïñ£¬¸Ã°´Å¥²»»áÈÃ¶ÁÈ¡Æ÷²Ù×÷
+                If ButtonRecTVCam.Text = MainForm_ButtonRecTVCamStart_Text_Str Then       '启动/停止录像按钮
+                    '开始录像，该按钮不会让读取器操作
                     StartRec_AC()
 
-                Else       '¿ªÊ¼Â¼ÖÆ
-                    'Í£Ö¹Â¼ÖÆ²¢ÖØÐÂ¿ªÊ¼Ô¤ÀÀ
+                Else       '开始录制
+                    '停止录制并重新开始预览
 
                     AC_Encoder.Stop()
                     ' Stopping, re-initialising and restarting the encoder brings back the plain
@@ -43,10 +43,10 @@ Partial Public Class MainForm
                     ULockControl(4)
                 End If
             End If
-            '----------------------------------------------------------------------------------------------------------------------  AC_Amount_Integer=0£¬Ã»ÓÐÊÓÆµÉè±¸
+            '----------------------------------------------------------------------------------------------------------------------  AC_Amount_Integer=0，没有视频设备
         Else
-            '¿Î±¾Â¼ÖÆÌõ¼þÅÐ¶Ï£ºÓÐ¿Î±¾Â¼ÖÆÇý¶¯³ÌÐòAV_Amount_Integer£¼£¾0,ÒÑµÇÈëÊÓÆµURL³¤¶È£¾£°£¬»úÆ÷µÄ²¥·ÅÄ£¿é·Ç²¥·Å¡¢Í£Ö¹¡¢×ªÈëµÈ×´Ì¬
-            If AV_Amount_Integer = 0 Then                                      'Ã»ÓÐÇý¶¯³ÌÐòµÄÊ±ºò
+            '课本录制条件判断：有课本录制驱动程序AV_Amount_Integer＜＞0,已登入视频URL长度＞０，机器的播放模块非播放、停止、转入等状态
+            If AV_Amount_Integer = 0 Then                                      '没有驱动程序的时候
                 If MessageBox.Show(MainForm_Msg_WMEncoderRequired_Str, MyApp.Msg_BoxTitle_String, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
                     System.Diagnostics.Process.Start(download_MS_Encoder_URL_Str)
@@ -54,8 +54,8 @@ Partial Public Class MainForm
 
                 End If
             Else
-                'ÉÏÃæÊÇAVµÄ¿Î±¾Â¼ÖÆ£¬ÏÂÃæÊÇASµÄ¿Î±¾Â¼ÖÆ
-                If CurrentFileURL_String.Length = 0 Then Exit Sub                     'Ã»ÊäÈëÓÐÐ§ÊÓÆµÃû
+                '上面是AV的课本录制，下面是AS的课本录制
+                If CurrentFileURL_String.Length = 0 Then Exit Sub                     '没输入有效视频名
                 ' Undefined, stopped and ready states leave without recording; paused, playing and
                 ' other states carry on.
                 If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsUndefined Then Exit Sub
@@ -65,7 +65,7 @@ Partial Public Class MainForm
                 ' Media reporting no picture size cannot be scaled below, so nothing is recorded.
                 If AxWindowsMediaPlayer1.currentMedia.imageSourceHeight <= 0 Or AxWindowsMediaPlayer1.currentMedia.imageSourceWidth <= 0 Then Exit Sub
 
-                If ButtonRecTVCam.Text = MainForm_ButtonRecTVCamStart_Text_Str Then       'Æô¶¯/Í£Ö¹Â¼Ïñ°´Å¥
+                If ButtonRecTVCam.Text = MainForm_ButtonRecTVCamStart_Text_Str Then       '启动/停止录像按钮
 
                     Dim Height_Integer As Integer
                     Dim Width_Integer As Integer
@@ -152,10 +152,10 @@ Partial Public Class MainForm
                     End Select
                     StartRec_AV_Pre()
 
-                Else       '¿ªÊ¼Â¼ÖÆ£¬Í£Ö¹Â¼ÖÆ
+                Else       '开始录制，停止录制
                     ' Stopping order: unlock the controls, stop the size timer, stop the encoder,
                     ' then drop the mouse restriction.
-                    ULockControl(2)                      '½âËøÃüÁî
+                    ULockControl(2)                      '解锁命令
 
                     TimerRecFileSize.Enabled = False
                     AV_Encoder.Stop()
@@ -189,13 +189,13 @@ Partial Public Class MainForm
         PreView.SetViewProperties(PreviewStream_Integer, PictureBoxCam.Handle.ToInt32)
         PreView.StartView(PreviewStream_Integer)
 
-        LockControl(4) '============================£¨ÔÚ×¨ÓÃµÄ½âËøÃüÁî²Ù×÷Ä£¿éÀïÃæÃüÁî£©LockControl
+        LockControl(4) '============================（在专用的解锁命令操作模块里面命令）LockControl
         '----------------------------------------------------------------------
         Do Until File.Exists(AC_File.LocalFileName)
             Application.DoEvents()
         Loop
 
-        '------------------------------------------------------------¼¤»îFileListBoxRecFileList¡°µÄ¸üÐÂÊÂ¼þ£¬Ê¹Â¼ÖÆµÄÊÓÆµÃûÔÚÎÄ¼þÁÐ±íÀï¿ÉÒÔ¸üÐÂ
+        '------------------------------------------------------------激活FileListBoxRecFileList“的更新事件，使录制的视频名在文件列表里可以更新
         FileListBoxRecFileList.Refresh()
 
         ' Stepping SelectedIndex selects the new recording. If it is not found, the last item is
@@ -209,7 +209,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub StartRec_AV_Pre()
         Dim i As UInt32
-        '-------------------------------------------------------------¿ªÊ¼Â¼ÖÆ
+        '-------------------------------------------------------------开始录制
         Me.Direction_String = "RD"
 
         ' The encoder is re-initialised on every pass. A True result from StartRec_AV means try
