@@ -97,7 +97,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub PictureBoxVolumeTop_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxVolumeTop.MouseUp
-        VolumeMouseDown_Bollean = False
+        VolumeMouseDown_Boolean = False
         ' The knob's Left runs from 90 to 140 and each pixel is two volume steps. So 90 gives 0,
         ' 115 gives 50 and 140 gives 100. The same formula restores the volume after mute and
         ' after screen recording.
@@ -105,12 +105,12 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub PictureBoxVolumeTop_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxVolumeTop.MouseDown
-        VolumeMouseDown_Bollean = True
+        VolumeMouseDown_Boolean = True
         VolumeMousePos_Point = e.Location
     End Sub
 
     Private Sub PictureBoxVolumeTop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxVolumeTop.MouseMove
-        If VolumeMouseDown_Bollean = True Then
+        If VolumeMouseDown_Boolean = True Then
             Dim x As Integer = VolumeMousePos_Point.X - e.X
             Dim y As Integer
             ' The knob follows the mouse only while strictly inside 89 to 141. The two checks
@@ -249,7 +249,7 @@ L0:
 
     Private Sub LabelProgressTop_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelProgressTop.MouseUp
         On Error Resume Next
-        ProgressMouseDown_Bollean = False
+        ProgressMouseDown_Boolean = False
         ' Inverse of the timer's mapping: the thumb offset over the track width gives the fraction
         ' of the duration. So 50 of 200 pixels on 120 s seeks to 30 s. Errors, such as having no
         ' current media, are ignored.
@@ -257,12 +257,12 @@ L0:
     End Sub
 
     Private Sub LabelProgressTop_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelProgressTop.MouseDown
-        ProgressMouseDown_Bollean = True
+        ProgressMouseDown_Boolean = True
         ProgressMousePos_Point = e.Location
     End Sub
 
     Private Sub LabelProgressTop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelProgressTop.MouseMove
-        If ProgressMouseDown_Bollean = True Then
+        If ProgressMouseDown_Boolean = True Then
             Dim x As Integer = ProgressMousePos_Point.X - e.X
             ' The thumb follows the mouse only while it is on the track. The checks below clamp it
             ' to the track's two ends, which map to position 0 and to the full duration.

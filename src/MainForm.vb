@@ -27,31 +27,16 @@ Partial Public Class MainForm
     Private RandomNumber As Integer
     Private toBeDeletedChannel_String As String
     Private ChannelsAccount_Integer As Integer
-    ''' <summary>
-    ''' Both arrays are Nothing until assigned, so reading Length or an element before then throws.
-    ''' </summary>
     Private ChannelsName_String() As String
     Private ChannelsURL_String() As String
     Private DoNotResize_Boolean As Boolean
     Private MouseRestric_Process As Process
-    ''' <summary>
-    ''' The encoder and profile manager stay Nothing until assigned, so any member call before then
-    ''' throws.
-    ''' </summary>
     Private ShowCam_Encoder As WMEncoderLib.WMEncoder
     Private ProfileMgr As WMEncoderLib.WMEncProfileManager
-    ''' <summary>
-    ''' Both mouse-down flags start False, and both point fields start at Point.Empty (0, 0) until
-    ''' assigned.
-    ''' </summary>
-    Private VolumeMouseDown_Bollean As Boolean = False
+    Private VolumeMouseDown_Boolean As Boolean = False
     Private VolumeMousePos_Point As Point
-    Private ProgressMouseDown_Bollean As Boolean = False
+    Private ProgressMouseDown_Boolean As Boolean = False
     Private ProgressMousePos_Point As Point
-    ''' <summary>
-    ''' Without an access modifier, Dim at class level makes this field Private. It holds eight
-    ''' names, so valid indexes run from 0 to 7.
-    ''' </summary>
     Dim MediaInfo_ItemName_String() As Object = {"Description", "Rating", "Copyright", "Genre", "Composer", "Album", "Artist", "Title"}
     Private MediaInfo_UShort As UShort
     Private MediaInfo_String As String
@@ -62,16 +47,8 @@ Partial Public Class MainForm
     Private OutputSizeW_Integer As Integer
     Private OutputSizeH_Integer As Integer
     Private Direction_String As String
-    ''' <summary>
-    ''' Only declared here, so WatchRecTime is Nothing until a Stopwatch is assigned.
-    ''' </summary>
     Private WatchRecTime As Stopwatch
 
-    ''' <summary>
-    ''' InitializeComponent must run before anything touches a control field. Until then every
-    ''' WithEvents field is Nothing, and any Handles clause is attached only when its field is
-    ''' assigned.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -79,14 +56,9 @@ Partial Public Class MainForm
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Child components are released only when disposing is True, meaning Dispose was called
-        ' from code and not from the finalizer. The container stays Nothing when nothing was added
-        ' to it, so the Nothing check stops a NullReferenceException.
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
-        ' This runs whatever the disposing flag is. Skipping it would leave the base form's window
-        ' handle and its own resources unreleased.
         MyBase.Dispose(disposing)
     End Sub
 End Class

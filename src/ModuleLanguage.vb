@@ -219,9 +219,6 @@ Module ModuleLanguage
 #End Region
 
 #Region "Rec_FormatForm"
-    ''' <summary>
-    ''' No initial value, so it stays Nothing until something assigns it.
-    ''' </summary>
     Public Rec_FormatForm_Str As String
     Public Rec_A_FormatForm_Title_Text_Str As String = "请选择录音格式"
     Public Rec_AV_FormatForm_Title_Text_Str As String = "请选择录视频格式"
