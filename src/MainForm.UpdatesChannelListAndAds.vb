@@ -1,8 +1,8 @@
 Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports System.IO
-Imports WMENCODERLib
-Imports WMPreviewLib
+Imports WMEncoderLib
+Imports WMPREVIEWLib
 Imports Microsoft.Win32
 
 Partial Public Class MainForm
