@@ -39,7 +39,7 @@ Public Class RecScreenOverlayForm
     Private Sub RecScreenOverlayForm_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Capture must be released first so Windows can take over the mouse. WM_SYSCOMMAND
-            ' (&H112) with &HF012 then starts a system move drag, so the whole borderless surface
+            ' with SC_DragMove then starts a system move drag, so the whole borderless surface
             ' drags like a title bar.
             ReleaseCapture()
             SendMessage(Me.Handle.ToInt32, WM_SYSCOMMAND, SC_DragMove, 0)
