@@ -549,9 +549,4 @@ L0:
 
 #End Region
 
-
-#Region "Component Designer generated code - Module First"
-
-#End Region
-
 End Class
